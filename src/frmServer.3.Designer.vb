@@ -1,0 +1,66 @@
+Partial Class frmServer
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rbSwitchAlarmClosed As System.Windows.Forms.RadioButton
+    Friend WithEvents rbSwitchAlarmOpen As System.Windows.Forms.RadioButton
+    Friend WithEvents chkSwitchAlarmEnabled As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents butSetFactoryCalDateToday As System.Windows.Forms.Button
+    Friend WithEvents chkPowerFirstTimeFlag As System.Windows.Forms.CheckBox
+    Friend WithEvents txtFactoryCalDate As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txtPowerSleepDelay As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txtPowerI2CWarmUp As System.Windows.Forms.TextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtSwitchAlarmDelay As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtSerialData As System.Windows.Forms.TextBox
+    Friend WithEvents butListen As System.Windows.Forms.Button
+    Friend WithEvents butSendData As System.Windows.Forms.Button
+    Friend WithEvents txtSendData As System.Windows.Forms.TextBox
+    Friend WithEvents txtGetDataInterval As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents chkGetData As System.Windows.Forms.CheckBox
+    Friend WithEvents tmrGetData As System.Windows.Forms.Timer
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents butClearSerialText As System.Windows.Forms.Button
+    Friend WithEvents butCFGSetTime As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents txtUserALARM_XMIT As System.Windows.Forms.TextBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtUserSTD_XMIT As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents chkSerialDBG_Only As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbUoM_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbUoM_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents butCFG_Save As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents butScaleCalcCH1 As System.Windows.Forms.Button
+    Friend WithEvents butScaleCalcCH2 As System.Windows.Forms.Button
+    Friend WithEvents butEnableSourceCurrent As System.Windows.Forms.Button
+    Friend WithEvents butGetData As System.Windows.Forms.Button
+    Friend WithEvents tpgHW_Cal As System.Windows.Forms.TabPage
+    Friend WithEvents butHW_Cal_Apply_CH2 As System.Windows.Forms.Button
+    Friend WithEvents butHW_Cal_Apply_CH1 As System.Windows.Forms.Button
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents dgvHW_Cal_CH2 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dgvHW_Cal_CH1 As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents lblAdvanced As System.Windows.Forms.Label
+    Friend WithEvents butHideAdvanced As System.Windows.Forms.Button
+    Friend WithEvents panStandardPix As System.Windows.Forms.Panel
+    Friend WithEvents panStandardData As System.Windows.Forms.Panel
+    Friend WithEvents panAdvanced As System.Windows.Forms.Panel
+    Friend WithEvents gbTechConfigWifi As System.Windows.Forms.GroupBox
+
+End Class
