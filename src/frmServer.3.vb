@@ -84,7 +84,7 @@ Partial Public Class frmServer
 
         ' Timer counts seconds since midnight, so this dates the last G5 comm 60 s back; in the
         ' first minute after midnight the value is negative.
-        dblLastG5CommTime = Timer - 60
+        dblLastG5CommTime = DateAndTime.Timer - 60
         butASCIIMacro.Tag = 0
 
     End Sub

@@ -29,7 +29,7 @@ Partial Public Class frmServer
                     SerialPort.BaudRate = intSP_BaudRate
                     SerialPort.Parity = Parity.None
                     SerialPort.DataBits = 8
-                    SerialPort.StopBits = Ports.StopBits.One
+                    SerialPort.StopBits = IO.Ports.StopBits.One
                     SerialPort.Open()
                 Catch ex As Exception
                     ' The timer has not been disabled yet, so the next tick retries the reopen.
@@ -49,7 +49,7 @@ Partial Public Class frmServer
                     tmrSerial.Interval = 5
                     intBytes2Read = SerialPort.BytesToRead()
                     If intBytes2Read > 0 Then
-                        With UtilitiesBML.SerialStream
+                        With UtilitiesGALSALIX.SerialStream
                             ' Buffered bytes are kept only while the start pointer sits on a 'G'.
                             ' Otherwise the pending fragment is dropped and the buffer restarts at
                             ' 0.
@@ -119,7 +119,7 @@ Partial Public Class frmServer
                         Exit Sub
                     End If
 
-                    If Not UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr) = 71 And UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 1) = 53 Then
+                    If Not UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr) = 71 And UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 1) = 53 Then
                         'NOT at the beginning of a G5 message
                         'advance pointer to the next G5x or exit if none
                         intRcvBuffStartPtr = GetNextG5(1)
@@ -137,7 +137,7 @@ Partial Public Class frmServer
                     If intRcvBuffEndPtr > 2500 And intRcvBuffStartPtr > 0 Then
                         'move everything in the buffer to the front so we have room for more
                         For i = intRcvBuffStartPtr To intRcvBuffEndPtr + 1
-                            UtilitiesBML.SerialStream.RCV_Buffer(i - intRcvBuffStartPtr) = UtilitiesBML.SerialStream.RCV_Buffer(i)
+                            UtilitiesGALSALIX.SerialStream.RCV_Buffer(i - intRcvBuffStartPtr) = UtilitiesGALSALIX.SerialStream.RCV_Buffer(i)
                         Next
                         intRcvBuffEndPtr = intRcvBuffEndPtr - intRcvBuffStartPtr
                         intRcvBuffStartPtr = 0
@@ -145,9 +145,9 @@ Partial Public Class frmServer
 
                     dblT1 = Microsoft.VisualBasic.DateAndTime.Timer
                     Do
-                        If (UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr) = 71) And (UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 1) = 53) Then
+                        If (UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr) = 71) And (UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 1) = 53) Then
                             'OK - we are on a G5 boundary
-                            Dim bytDataLen As Integer = UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 9)
+                            Dim bytDataLen As Integer = UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr + 9)
                             ' The packet is left in place until all of it has arrived. With length
                             ' byte 20 at start 0, intRcvBuffEndPtr must reach 32 before it is
                             ' copied out.
@@ -155,9 +155,9 @@ Partial Public Class frmServer
                                 'we don't have enough room or the chars in the buffer to make a packet
                                 Exit Do
                             End If
-                            ReDim UtilitiesBML.SerialStream.RCV_PacketBytes(12 + bytDataLen)
-                            For i = 0 To UtilitiesBML.SerialStream.RCV_PacketBytes.Length - 1
-                                UtilitiesBML.SerialStream.RCV_PacketBytes(i) = UtilitiesBML.SerialStream.RCV_Buffer(intRcvBuffStartPtr + i)
+                            ReDim UtilitiesGALSALIX.SerialStream.RCV_PacketBytes(12 + bytDataLen)
+                            For i = 0 To UtilitiesGALSALIX.SerialStream.RCV_PacketBytes.Length - 1
+                                UtilitiesGALSALIX.SerialStream.RCV_PacketBytes(i) = UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr + i)
                             Next
                             blnAtLeast1HB = ProcessG5_Msg()
 
@@ -522,7 +522,7 @@ Partial Public Class frmServer
 
         If intStartIdx <= intRcvBuffEndPtr - 2 Then
             For i = intStartIdx To intRcvBuffEndPtr - 2
-                If UtilitiesBML.SerialStream.RCV_Buffer(i) = 71 And UtilitiesBML.SerialStream.RCV_Buffer(i + 1) = 53 Then
+                If UtilitiesGALSALIX.SerialStream.RCV_Buffer(i) = 71 And UtilitiesGALSALIX.SerialStream.RCV_Buffer(i + 1) = 53 Then
                     intRet = i
                     Exit For
                 End If
@@ -637,12 +637,12 @@ Partial Public Class frmServer
     Public Function GetDT_IDX(DT As Integer, UnitIDX As Integer) As Integer
         GetDT_IDX = 0
         On Error GoTo L0
-        For i = 0 To UtilitiesBML.DataType.Length - 1
-            If UtilitiesBML.DataType(i).DataType = DT Then
-                If UtilitiesBML.DataType(i).UnitIDX = UnitIDX Then
+        For i = 0 To UtilitiesGALSALIX.DataType.Length - 1
+            If UtilitiesGALSALIX.DataType(i).DataType = DT Then
+                If UtilitiesGALSALIX.DataType(i).UnitIDX = UnitIDX Then
                     Return i
                 End If
-            ElseIf UtilitiesBML.DataType(i).DataType > DT Then
+            ElseIf UtilitiesGALSALIX.DataType(i).DataType > DT Then
                 Exit Function
             End If
         Next
@@ -701,7 +701,7 @@ L0:
             SerialPort.BaudRate = intSP_BaudRate
             SerialPort.Parity = Parity.None
             SerialPort.DataBits = 8
-            SerialPort.StopBits = Ports.StopBits.One
+            SerialPort.StopBits = IO.Ports.StopBits.One
             SerialPort.Open()
         End If
         SerialPort.DiscardInBuffer()

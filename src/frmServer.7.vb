@@ -166,7 +166,7 @@ Partial Public Class frmServer
                                 Pauser(0.11)
 
                                 '---------------------
-                                If VPx.Radio.Type = Rality._Modulation.M900 Or VPx.Radio.Type = Rality._Modulation.M868 Then
+                                If VPx.Radio.Type = VPx.eRadioType.e900 Or VPx.Radio.Type = VPx.eRadioType.e868 Then
                                     '---------------------
                                     '********* RADIO SETTING READ *********
                                     '---------------------
@@ -187,7 +187,7 @@ Partial Public Class frmServer
                                     End If
                                 End If
 
-                                If VPx.Radio.Type = Rality._Modulation.WiFi Then
+                                If VPx.Radio.Type = VPx.eRadioType.WiFi Then
                                     '---------------------
                                     '********* WIFI RADIO SETTING READ *********
                                     '---------------------
@@ -211,7 +211,7 @@ Partial Public Class frmServer
                                 lblReadConfig.Visible = False
                                 PopulateGrids()  'Populate new VPx parms to Form0 Data Grids
                                 panStandardData.Visible = True
-                                If VPx.Radio.Type = Rality._Modulation.WiFi Then
+                                If VPx.Radio.Type = VPx.eRadioType.WiFi Then
                                     gbTechConfigWifi.Visible = True
                                     gbTechConfigRF.Visible = False
                                 Else
@@ -261,7 +261,7 @@ Show_Error:
 
             If Not (SerialPort.IsOpen) Then Exit Sub
             Dim rate As Integer = BAUD_VPX_115K 'VPx Baud Rate
-            If chkAmegaRS485.Checked Then
+            If chkQuarotraRS485.Checked Then
                 rate = BAUD_AMEGA_19K
             End If
             ' The sniffer box is tested last, so with both boxes checked 57600 wins over 19200.
@@ -475,9 +475,9 @@ ErrorHandle:
 
         If rb_900.Checked Or rb_868.Checked Then
             If rb_900.Checked Then
-                VPx.Radio.Type = Rality._Modulation.M900
+                VPx.Radio.Type = VPx.eRadioType.e900
             Else
-                VPx.Radio.Type = Rality._Modulation.M868
+                VPx.Radio.Type = VPx.eRadioType.e868
             End If
             VPx.Radio.Max_Num_Forward_Attempts = dgv_RADIO_CFG(0, 0).Value
             VPx.Radio.DC_Radio_Timeout = dgv_RADIO_CFG(0, 1).Value
@@ -499,7 +499,7 @@ ErrorHandle:
             VPx.RF.FCC_TestChannel = dgv_RADIO_CFG(0, 11).Value
             Exit Sub
         ElseIf rb_WiFi.Checked Then
-            VPx.Radio.Type = Rality._Modulation.WiFi
+            VPx.Radio.Type = VPx.eRadioType.WiFi
             VPx.Radio.Max_Num_Forward_Attempts = dgv_RADIO_CFG(0, 0).Value
             VPx.Radio.DC_Radio_Timeout = dgv_RADIO_CFG(0, 1).Value
             VPx.Radio.BAT_Radio_Timeout = dgv_RADIO_CFG(0, 2).Value

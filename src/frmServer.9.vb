@@ -1,4 +1,4 @@
-Imports UtilitiesBML
+Imports ViewPoint_VCAT.UtilitiesGALSALIX
 Imports System.IO
 Imports System.IO.Ports
 Partial Public Class frmServer
@@ -471,15 +471,15 @@ EXIT_SUB:
         WaitForACK = False
 
         bAckFlag = False
-        zTime = Timer
+        zTime = DateAndTime.Timer
         t = zTime
         ' Timer counts seconds since midnight and restarts at 0. A wait that spans midnight sees a
         ' difference near 86400 and ends at once.
-        Do While Math.Abs(Timer - zTime) < intDelay
+        Do While Math.Abs(DateAndTime.Timer - zTime) < intDelay
             '-- Allow the main app loop to continue
             '--
-            If Math.Abs(Timer - t) > 0.03 Then
-                t = Timer
+            If Math.Abs(DateAndTime.Timer - t) > 0.03 Then
+                t = DateAndTime.Timer
                 Application.DoEvents()
             End If
 

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports MesaCotsShare.MESA_Conversion
+Imports ViewPoint_VCAT.MesaConversion
 
 Partial Public Class frmServer
     Inherits System.Windows.Forms.Form
@@ -188,7 +188,7 @@ BadFormat:
     Private Sub butHW_Cal_Apply_CH1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHW_Cal_Apply_CH1.Click
         GridToCH_HW_Cal()
         SerialStream.Data = VPx.HW_CH_CAL(0).Serialize
-        SerialStream.Command = eG5SerialCmdType.CONFIG_HW_CH1
+        SerialStream.Command = SerialStream.Commands.CONFIG_HW_CH1
         SerialStream.DataLength = SerialStream.Data.Count
         SerialStream.Serialize()
         Dim bAckOk As Boolean = False
@@ -209,7 +209,7 @@ BadFormat:
     Private Sub butHW_Cal_Apply_CH2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butHW_Cal_Apply_CH2.Click
         GridToCH_HW_Cal()
         SerialStream.Data = VPx.HW_CH_CAL(1).Serialize
-        SerialStream.Command = eG5SerialCmdType.CONFIG_HW_CH2
+        SerialStream.Command = SerialStream.Commands.CONFIG_HW_CH2
         SerialStream.DataLength = SerialStream.Data.Count
         SerialStream.Serialize()
         Dim bAckOk As Boolean = False
@@ -299,7 +299,7 @@ ApplyAllConfig_Abort:
     Private Sub butTechApplyRadio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTech_ApplyRadio.Click
         Cursor = Cursors.WaitCursor
 
-        If VPx.Radio.Type = eRadioType.WIFI_900 Then
+        If VPx.Radio.Type = VPx.eRadioType.WiFi Then
 
             'Validate WiFi Settings
             If chkTechWifiUseWEP.Checked Then
@@ -557,7 +557,7 @@ Bad_Call:
                         ' Masking with &HFF keeps only the low byte of each character code.
                         SerialStream.Data(6 + j) = CByte(Asc(BinaryFileName.Substring(j, 1)) And &HFF)
                     Next
-                    SerialStream.Command = eG5SerialCmdType.FILE_REQUEST : SerialStream.DataLength = SerialStream.Data.Count
+                    SerialStream.Command = SerialStream.Commands.FILE_REQUEST : SerialStream.DataLength = SerialStream.Data.Count
                     SerialStream.Serialize()
                     Dim bRequestAckOk As Boolean = False
                     ' The file request is sent at most twice, with a 1.1 pause only between
@@ -598,7 +598,7 @@ Bad_Call:
         Cursor = Cursors.Default
 
         ' Timer is seconds since midnight.
-        dblLastG5CommTime = Timer
+        dblLastG5CommTime = DateAndTime.Timer
 
         Exit Sub
 

@@ -1,0 +1,82 @@
+Imports System.Threading
+
+''' <summary>
+''' Runs the program's main form on one UI thread, as the program's own start does, and lets the
+''' tests act on that thread; answers the dialogs the form opens, in order, and records them.
+''' </summary>
+Module UI
+    Private frm As frmServer
+    Public Errors As New List(Of Exception)
+    ''' <summary>Text of each dialog answered: the caption, then the message.</summary>
+    Public Dialogs As New List(Of String)
+    Private ReadOnly Answers As New Queue(Of String)
+    Private WithEvents tmrAnswer As Windows.Forms.Timer
+
+    Public Sub Run(ByVal action As Action)
+        If frm Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            Dim t As New Thread(Sub()
+                                    AddHandler Application.ThreadException, Sub(s, e) Errors.Add(e.Exception)
+                                    frm = frmServer
+                                    AddHandler frm.Shown, Sub() ready.Set()
+                                    tmrAnswer = New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+                                    Application.Run(frm)
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.IsBackground = True
+            t.Start()
+            ready.WaitOne()
+        End If
+        ' The default instance lives in the UI thread's call context: keep the caller's out of it.
+        Using ExecutionContext.SuppressFlow()
+            frm.Invoke(action)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Queues answers for the next dialogs: a button's text for a message box, a path for a file
+    ''' dialog.
+    ''' </summary>
+    Public Sub Answer(ByVal ParamArray strAnswers() As String)
+        SyncLock Answers
+            For Each a In strAnswers
+                Answers.Enqueue(a)
+            Next
+        End SyncLock
+    End Sub
+
+    Public Function CallPrivate(ByVal strName As String, ByVal ParamArray args() As Object) As Object
+        Dim result As Object = Nothing
+        Run(Sub() result = GetType(frmServer).GetMethod(strName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(frmServer, args))
+        Return result
+    End Function
+
+    Public Sub Click(ByVal strHandler As String)
+        CallPrivate(strHandler, frmServer, EventArgs.Empty)
+    End Sub
+
+    Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
+        Dim dlg As Form = Application.OpenForms.Cast(Of Form).ToList.FirstOrDefault(Function(f) f IsNot frm AndAlso f.Visible)
+        If dlg Is Nothing Then Exit Sub
+        Dim strAnswer As String
+        SyncLock Answers
+            If Answers.Count = 0 Then Exit Sub
+            strAnswer = Answers.Dequeue
+        End SyncLock
+        Dim msg = dlg.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dialogs.Add(dlg.Text & ": " & If(msg Is Nothing, "", msg.GetValue(dlg)))
+        Dim controls As New List(Of Control)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             controls.Add(c)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(dlg)
+        If msg Is Nothing Then
+            controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = strAnswer
+            strAnswer = If(dlg.Text.Contains("Save"), "Save", "Open")
+        End If
+        controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
+    End Sub
+End Module
