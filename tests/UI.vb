@@ -80,3 +80,47 @@ Module UI
         controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
     End Sub
 End Module
+
+''' <summary>The VPx stand-in of stubs/ in its own process, on a new pseudo-terminal.</summary>
+Public Class StandIn
+    Implements IDisposable
+    Private ReadOnly p As Process
+    Public ReadOnly Path As String
+    ''' <summary>What the stand-in printed: what it stored, received and did.</summary>
+    Public ReadOnly Lines As New List(Of String)
+
+    Public Sub New(ByVal strArgs As String)
+        Dim root As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
+        p = Process.Start(New ProcessStartInfo("mono", IO.Path.Combine(root, "stubs/VPxStandIn/bin/Debug/net48/VPxStandIn.exe") & " " & strArgs) With {
+                          .UseShellExecute = False, .RedirectStandardOutput = True})
+        Path = p.StandardOutput.ReadLine()
+        Dim t As New Threading.Thread(Sub()
+                                          Do
+                                              Dim l As String = p.StandardOutput.ReadLine()
+                                              If l Is Nothing Then Exit Do
+                                              SyncLock Lines
+                                                  Lines.Add(l)
+                                              End SyncLock
+                                          Loop
+                                      End Sub) With {.IsBackground = True}
+        t.Start()
+        UI.Run(Sub() frmServer.cmbCOM_Port.Text = Path)
+    End Sub
+
+    ''' <summary>The last line that starts with strStart, waiting for it up to five seconds.</summary>
+    Public Function Last(ByVal strStart As String) As String
+        For i = 1 To 50
+            SyncLock Lines
+                Dim l As String = Lines.LastOrDefault(Function(x) x.StartsWith(strStart))
+                If l IsNot Nothing Then Return l
+            End SyncLock
+            Threading.Thread.Sleep(100)
+        Next
+        Return ""
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        p.Kill()
+        p.WaitForExit()
+    End Sub
+End Class
