@@ -35,10 +35,11 @@ Module UI
 
     ''' <summary>
     ''' Queues answers for the next dialogs: a button's text for a message box, a path for a file
-    ''' dialog.
+    ''' dialog; none clears the queue.
     ''' </summary>
     Public Sub Answer(ByVal ParamArray strAnswers() As String)
         SyncLock Answers
+            If strAnswers.Length = 0 Then Answers.Clear()
             For Each a In strAnswers
                 Answers.Enqueue(a)
             Next
@@ -77,7 +78,8 @@ Module UI
             controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = strAnswer
             strAnswer = If(dlg.Text.Contains("Save"), "Save", "Open")
         End If
-        controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strAnswer).PerformClick()
+        Dim buttons = controls.OfType(Of Button)
+        Call If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = strAnswer), buttons.First).PerformClick()
     End Sub
 End Module
 
@@ -104,12 +106,17 @@ Public Class StandIn
                                           Loop
                                       End Sub) With {.IsBackground = True}
         t.Start()
-        UI.Run(Sub() frmServer.cmbCOM_Port.Text = Path)
+        ' As for a user, the listener has time to move the open port to the new name.
+        UI.Run(Sub()
+                   frmServer.cmbCOM_Port.Text = Path
+                   Pauser(0.3)
+               End Sub)
+        UI.Answer()
     End Sub
 
-    ''' <summary>The last line that starts with strStart, waiting for it up to five seconds.</summary>
-    Public Function Last(ByVal strStart As String) As String
-        For i = 1 To 50
+    ''' <summary>The last line that starts with strStart, waiting for one up to intWait tenths of a second.</summary>
+    Public Function Last(ByVal strStart As String, Optional ByVal intWait As Integer = 50) As String
+        For i = 0 To intWait
             SyncLock Lines
                 Dim l As String = Lines.LastOrDefault(Function(x) x.StartsWith(strStart))
                 If l IsNot Nothing Then Return l

@@ -3,8 +3,9 @@
 ' the program expects a VPx to: reads, writes, clock, verbosity, reports, ASCII mode and file
 ' uploads. Everything it stores or does is printed on standard output, one line each.
 '
-'   mono VPxStandIn.exe [900|868|wifi|none] [sniffer]
+'   mono VPxStandIn.exe [900|868|wifi|none] [sniffer|mute]
 '
+' "mute" makes it a device that does not answer: it only prints the command of each frame.
 ' "sniffer" makes it send radio beacons as length-prefixed records instead, as the port sees
 ' them in the program's Linx Sniffer mode.
 Imports System.Threading
@@ -36,6 +37,7 @@ Module VPxStandIn
     Private strUploadName As String                   ' Nothing for firmware
     Private intUploadCRC As Integer
     Private intDebugStep As Integer
+    Private blnMute As Boolean
     Private ReadOnly Images As New Dictionary(Of String, Byte())
 
     ' Read command -> block; a write command answers with its read command.
@@ -46,6 +48,7 @@ Module VPxStandIn
 
     Sub Main(ByVal args() As String)
         Dim strArgs As String = String.Join(" ", args).ToLower
+        blnMute = strArgs.Contains("mute")
         With VPx
             .Dev.FW_Rev = "1.04.07" : .Dev.SN = &H52001234UI : .Dev.Fast_Rate = 30 : .Dev.DAQ_SAmple_Rate = 60
             .Dev.LCD_Presence = 1 : .Dev.User_Config_CRC = &H1A2B
@@ -166,7 +169,9 @@ Module VPxStandIn
                     Dim f() As Byte = buf.Take(12 + buf(9)).ToArray
                     buf.RemoveRange(0, f.Length)
                     Dim n2 As Integer = f(9)
-                    If f(10 + n2) + 256 * f(11 + n2) <> CRC(f, 0, 9 + n2) Then
+                    If blnMute Then
+                        Say("IGNORED " & f(2))
+                    ElseIf f(10 + n2) + 256 * f(11 + n2) <> CRC(f, 0, 9 + n2) Then
                         Say("BAD CRC for command " & f(2))
                         SendFrame(f(2), {}, f(3), CUSTOM_ERR_CODE.BAD_CRC)
                     Else
@@ -192,6 +197,7 @@ Module VPxStandIn
                 Say("CLOCK " & DateAdd(DateInterval.Second, Clock, #1/1/2000#).ToString("yyyy-MM-dd HH:mm:ss") & " UTC")
                 SendFrame(bytCmd, {}, bytSeq)
             Case 16 To 26
+                Say("READ " & bytCmd)
                 SendFrame(bytCmd, Blocks(bytCmd).Serialize, bytSeq)
             Case &H20 To &H2A
                 Dim bytRead As Byte = WriteToRead(bytCmd)
@@ -199,7 +205,7 @@ Module VPxStandIn
                     Say("BAD LENGTH for command " & bytCmd)
                     SendFrame(bytCmd, {}, bytSeq, CUSTOM_ERR_CODE.BAD_LENGTH)
                 Else
-                    Say("STORED " & Describe(Blocks(bytRead)))
+                    Say("STORED " & bytRead & " " & Describe(Blocks(bytRead)))
                     SendFrame(bytRead, Blocks(bytRead).Serialize, bytSeq)
                 End If
             Case 48                                           ' file request: size, CRC and, for an image, its name
