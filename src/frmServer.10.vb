@@ -63,6 +63,7 @@ Partial Public Class frmServer
             If strFileName = "" Then Exit Sub
             If Not strFileName.EndsWith(".bin") Then
                 MsgBox("The selected file (" & strFileName & ") is not a valid VPx firmware file (must be of type *.bin)!", MsgBoxStyle.Critical, "Invalid File Type")
+                Exit Sub
             End If
 
             Dim strCurrRadioType As String = ""

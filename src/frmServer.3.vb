@@ -108,12 +108,12 @@ Partial Public Class frmServer
         If Filename = "" Then Exit Sub
         ' The Null label is the end of the sub, so any error leaves strInitialDirectory as it was.
         On Error GoTo Null
-        filedir = Split(Filename, "\")
+        filedir = Split(Filename, IO.Path.DirectorySeparatorChar)
         ' A name with no backslash leaves strInitialDirectory unchanged.
         If filedir.Count > 1 Then
             fileColon = filedir(0)
             For i = 1 To filedir.Count - 2
-                fileColon = fileColon + "\" & filedir(i)
+                fileColon = fileColon + IO.Path.DirectorySeparatorChar & filedir(i)
             Next
             strInitialDirectory = fileColon
             Call INI_Write()

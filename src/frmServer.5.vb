@@ -262,7 +262,7 @@ Partial Public Class frmServer
                 End If
 
             'Simple string ACKs
-            Case SerialStream.Commands.VPX_LOCATE_CMD, SerialStream.Commands.VPx_FORCE_SLEEP, SerialStream.Commands.SET_SYSTICK_CMD, SerialStream.Commands.ERASE_DATA_CMD
+            Case SerialStream.Commands.VPX_LOCATE_CMD, SerialStream.Commands.VPx_FORCE_SLEEP, SerialStream.Commands.SET_SYSTICK_CMD, SerialStream.Commands.ERASE_DATA_CMD, SerialStream.Commands.FILE_REQUEST
                 If SEND Then
                     SerialStream.Command = SerialStream.Commands.None
                 End If

@@ -603,7 +603,7 @@ Derr:
     BinaryFileCRCstr = Format(crc, "X4")
 
     ' Get File Name only from Pathname strFN
-    Dim imagepath() As String = strFN.Split("\")
+    Dim imagepath() As String = strFN.Split(IO.Path.DirectorySeparatorChar)
     ' The last segment after "\" is the file name, e.g. "C:\fw\a.bin" gives "a.bin".
     BinaryFileName = imagepath(imagepath.Count - 1)
 
@@ -622,7 +622,7 @@ Derr:
       End If
     End If
 
-    Dim foldername() As String = strFN.Split("\")
+    Dim foldername() As String = strFN.Split(IO.Path.DirectorySeparatorChar)
     Dim strfolder As String = ""
     ' Rejoins every segment but the last, so "C:\fw\a.bin" gives "C:\fw". A name with no "\"
     ' leaves the folder empty.
@@ -630,7 +630,7 @@ Derr:
       If im = 0 Then
         strfolder = foldername(im)
       Else
-        strfolder = strfolder + "\" + foldername(im)
+        strfolder = strfolder + IO.Path.DirectorySeparatorChar + foldername(im)
       End If
     Next
     OpenFileDialog1.InitialDirectory = strfolder

@@ -521,7 +521,7 @@ Bad_Call:
             ' The folder comes from removing "\" & name from the full path, e.g. "C:\img\a.lcd" ->
             ' "C:\img". Every occurrence of that text is removed.
             Dim strFolder As String = OpenFileDialog1.SafeFileName
-            FileName = FileName.Replace("\" & strFolder, "")
+            FileName = FileName.Replace(IO.Path.DirectorySeparatorChar & strFolder, "")
             Dim ff As Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(FileName)
             ReDim strFilesToUpload(ff.Count - 1)
             For i As Integer = 0 To ff.Count - 1
