@@ -55,6 +55,7 @@ Partial Public Class frmServer
 
         '----Scan for available Serial/COM ports
         Call GetCommPorts()
+        Call INI_Read()
 
         '----Initialize the VPx Configuration data structure and the SerialStream Object data structure
         Call VPx.Initialize()
@@ -91,12 +92,22 @@ Partial Public Class frmServer
 
 
     '-------------------------------------
+    ''' <summary>
+    ''' The settings file in the user's application data folder keeps the last folder and COM port.
+    ''' </summary>
     Private Sub INI_Read()
-
+        strAppDataFolder = System.IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "ViewPoint VCAT")
+        Dim strFile As String = System.IO.Path.Combine(strAppDataFolder, "VCAT.ini")
+        If Not System.IO.File.Exists(strFile) Then Exit Sub
+        For Each strLine As String In System.IO.File.ReadAllLines(strFile)
+            If strLine.StartsWith("Folder=") Then strInitialDirectory = strLine.Substring(7)
+            If strLine.StartsWith("Port=") AndAlso strLine.Length > 5 Then cmbCOM_Port.Text = strLine.Substring(5)
+        Next
     End Sub
 
     Private Sub INI_Write()
-
+        System.IO.Directory.CreateDirectory(strAppDataFolder)
+        System.IO.File.WriteAllLines(System.IO.Path.Combine(strAppDataFolder, "VCAT.ini"), {"Folder=" & strInitialDirectory, "Port=" & cmbCOM_Port.Text})
     End Sub
 
     '--------------------------------------------------------------------
