@@ -639,6 +639,8 @@ errorhandler:
         Else
             txtSerialData.AppendText(Environment.NewLine & strData)
         End If
+        ' While logging, lblLogToFileName holds the chosen file; it is empty otherwise.
+        If lblLogToFileName.Text <> "" Then System.IO.File.AppendAllText(lblLogToFileName.Text, strData & Environment.NewLine)
     End Sub
 #End Region
 

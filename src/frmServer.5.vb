@@ -221,6 +221,7 @@ Partial Public Class frmServer
                         End If
                     Next idx
                     str1 = str1 & Chr(13) & Chr(10) & "Radio Module Rev: " & VPx.Status.RadioModuleRev
+                    str = str1
                     SerialStream.Command = SerialStream.Commands.None
                 End If
 
@@ -244,6 +245,7 @@ Partial Public Class frmServer
                         retString = retString & (SerialStream.Data(7 + idx * 8) And &H7).ToString.Trim & vbTab
                         retString = retString & Environment.NewLine
                     Next
+                    str = retString
                 End If
 
             Case SerialStream.Commands.VPX_MEAS
@@ -259,6 +261,7 @@ Partial Public Class frmServer
                     retstr = retstr & "Last Transmit:  " & MesaConversion.G5TimetoDate(VPx.Meas.Last_XMIT_TIME).ToString & Environment.NewLine
                     retstr = retstr & "Next Transmit:  " & MesaConversion.G5TimetoDate(VPx.Meas.Next_XMIT_TIME).ToString & Environment.NewLine
                     retstr = retstr & "Next Measure:   " & MesaConversion.G5TimetoDate(VPx.Meas.Next_MEAS_TIME).ToString & Environment.NewLine
+                    str = retstr
                 End If
 
             'Simple string ACKs

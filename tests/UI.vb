@@ -11,6 +11,8 @@ Module UI
     Public Dialogs As New List(Of String)
     Private ReadOnly Answers As New Queue(Of String)
     Private WithEvents tmrAnswer As Windows.Forms.Timer
+    Private dlgSeen As Form
+    Private dtSeen As Date
 
     Public Sub Run(ByVal action As Action)
         If frm Is Nothing Then
@@ -61,7 +63,12 @@ Module UI
         If dlg Is Nothing Then Exit Sub
         Dim strAnswer As String
         SyncLock Answers
-            If Answers.Count = 0 Then Exit Sub
+            If Answers.Count = 0 Then
+                ' A dialog no test answers is closed after a while, so that the run goes on.
+                If dlg IsNot dlgSeen Then dlgSeen = dlg : dtSeen = Now
+                If (Now - dtSeen).TotalSeconds > 20 Then Errors.Add(New Exception("Unanswered dialog: " & dlg.Text)) : dlg.Close()
+                Exit Sub
+            End If
             strAnswer = Answers.Dequeue
         End SyncLock
         Dim msg = dlg.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -76,7 +83,7 @@ Module UI
         walk(dlg)
         If msg Is Nothing Then
             controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = strAnswer
-            strAnswer = If(dlg.Text.Contains("Save"), "Save", "Open")
+            strAnswer = If(controls.OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Save"), "Save", "Open")
         End If
         Dim buttons = controls.OfType(Of Button)
         Call If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = strAnswer), buttons.First).PerformClick()
@@ -131,3 +138,24 @@ Public Class StandIn
         p.WaitForExit()
     End Sub
 End Class
+
+Module Waits
+    ''' <summary>Lets the form run until its serial text box holds strPart, up to intSeconds.</summary>
+    Public Function WaitText(ByVal strPart As String, Optional ByVal intSeconds As Integer = 10) As Boolean
+        Dim blnFound As Boolean
+        For i = 0 To intSeconds * 5
+            Run(Sub()
+                    Pauser(0.2)
+                    blnFound = frmServer.txtSerialData.Text.Contains(strPart)
+                End Sub)
+            If blnFound Then Return True
+        Next
+        Return False
+    End Function
+
+    Public Function SerialText() As String
+        Dim s As String = ""
+        Run(Sub() s = frmServer.txtSerialData.Text)
+        Return s
+    End Function
+End Module

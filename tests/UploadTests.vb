@@ -1,11 +1,13 @@
 Public Class UploadTests
+    Private Shared ReadOnly Folder As String = IO.Path.Combine(IO.Path.GetTempPath, "vcat-upload-" & Guid.NewGuid.ToString("N"))
+
     Private Shared Function MakeFile(ByVal strName As String, ByVal intSize As Integer, Optional ByVal strText As String = "") As String
         Dim bytFile(intSize - 1) As Byte
         For i = 0 To intSize - 1
             bytFile(i) = CByte((i * 7) And 255)
         Next
         If strText <> "" Then Text.Encoding.ASCII.GetBytes(strText).CopyTo(bytFile, 100)
-        Dim strPath As String = IO.Path.Combine(IO.Path.GetTempPath, "vcat-upload", strName)
+        Dim strPath As String = IO.Path.Combine(Folder, strName)
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(strPath))
         IO.File.WriteAllBytes(strPath, bytFile)
         Return strPath
