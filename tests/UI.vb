@@ -55,7 +55,7 @@ Module UI
     End Function
 
     Public Sub Click(ByVal strHandler As String)
-        CallPrivate(strHandler, frmServer, EventArgs.Empty)
+        CallPrivate(strHandler, frm, EventArgs.Empty)
     End Sub
 
     Private Sub tmrAnswer_Tick(sender As Object, e As EventArgs) Handles tmrAnswer.Tick
