@@ -70,8 +70,8 @@ Partial Public Class frmServer
         dtLocalTime.ToString()
 
         blnNeedConfig = False
-        blnHideAdvanced = True     'Hide advanced commands and responses
-        lblAdvanced.Visible = False
+        blnHideAdvanced = Not My.Application.CommandLineArgs.Contains("/advanced")     'Hide advanced commands and responses
+        lblAdvanced.Visible = Not blnHideAdvanced
 
         '---- G5 Log File/open Save As Dialog box (Debugging)
         OpenFileDialog1.InitialDirectory = strAppDataFolder
