@@ -425,6 +425,37 @@ Null:
 
         dgv_DEV_CFG.RowCount = dgv_DEV_CFG.RowCount   '----Force a repaint
 
+        '-----Chan Hardware Config and Switch / Power tabs (the reverse of GridToCH_HW and GridToSWITCHnPOWER)
+        cmbInputType_1.SelectedIndex = VPx.HW_CH(0).Data_Type
+        cmbMeasureType_1.SelectedIndex = VPx.HW_CH(0).Meas_Type - 1
+        cmbDecimals_1.SelectedIndex = VPx.HW_CH(0).Display_Digits
+        txtSourceAmps_1.Text = VPx.HW_CH(0).RTD_Source_Amps
+        cmbInputType_2.SelectedIndex = VPx.HW_CH(1).Data_Type
+        cmbMeasureType_2.SelectedIndex = VPx.HW_CH(1).Meas_Type - 1
+        cmbDecimals_2.SelectedIndex = VPx.HW_CH(1).Display_Digits
+        txtSourceAmps_2.Text = VPx.HW_CH(1).RTD_Source_Amps
+        For i = 0 To 5
+            dgv_HW_CH1(0, i).Value = VPx.HW_CH(0).k(i)
+            dgv_HW_CH2(0, i).Value = VPx.HW_CH(1).k(i)
+        Next
+
+        cmbSwitchType.SelectedIndex = VPx.Switch.Type
+        chkSwitchAlarmEnabled.Checked = (VPx.Switch.Alarm_Enabled = &H1)
+        rbSwitchAlarmClosed.Checked = (VPx.Switch.Alarm_On_State = &H1)
+        rbSwitchAlarmOpen.Checked = Not rbSwitchAlarmClosed.Checked
+        txtSwitchAlarmDelay.Text = VPx.Switch.Alarm_Delay
+        txtPowerSleepDelay.Text = VPx.Power.Sleep_Delay
+        txtPowerI2CWarmUp.Text = VPx.Power.I2C_Warm_Up
+        txtFactoryCalDate.Text = CStr(G5TimetoDate(VPx.Power.Factory_Cal_Date))
+        chkPowerFirstTimeFlag.Checked = (VPx.Power.First_Power_Up = &H1)
+        If VPx.Power.Local_Alert_Supress = &H0 Then
+            rbLocalAlertSupressNone.Checked = True
+        ElseIf VPx.Power.Local_Alert_Supress = &H1 Then
+            rbLocalAlertSupressAudible.Checked = True
+        Else
+            rbLocalAlertSupressAudibleAndLED.Checked = True
+        End If
+
         '-----Begin with 900/868 RADIO PARAMETERS group
         txtMainSN.Text = Format(VPx.Dev.SN, "X8")
         txtTech_FW.Text = VPx.Dev.FW_Rev   '----- Config Tab

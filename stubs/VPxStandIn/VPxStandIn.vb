@@ -59,6 +59,11 @@ Module VPxStandIn
             .WiFi.Subnet_Mask = {0, 255, 255, 255} : .WiFi.Gateway_IP = {1, 1, 168, 192} : .WiFi.Local_IP = {77, 1, 168, 192}
             .WiFi.DHCP_Mode = 1 : .WiFi.DHCP_Wait_Timeout = 30 : .WiFi.JOIN_Timeout = 20
             .User.Standard_Xmit_Interval = 300 : .User.Alarm_Xmit_Interval = 60
+            .HW_CH(0).Data_Type = 1 : .HW_CH(0).Meas_Type = 1 : .HW_CH(0).Display_Digits = 2 : .HW_CH(0).RTD_Source_Amps = 0.001 : .HW_CH(0).k = {-242, 2.25, 0.0025, 0, 0, 0}
+            .HW_CH(1).Data_Type = 6 : .HW_CH(1).Meas_Type = 3 : .HW_CH(1).Display_Digits = 1 : .HW_CH(1).k = {-25, 6.25, 0, 0, 0, 0}
+            .Switch.Type = 1 : .Switch.Alarm_Enabled = 1 : .Switch.Alarm_On_State = 1 : .Switch.Alarm_Delay = 15
+            .Power.Sleep_Delay = 120 : .Power.I2C_Warm_Up = 50 : .Power.Factory_Cal_Date = CUInt(DateDiff(DateInterval.Second, #1/1/2000#, #3/2/2026#))
+            .Power.First_Power_Up = 1 : .Power.Local_Alert_Supress = 2
             .Status.Battery = 87 : .Status.Board_Temp = 23.5 : .Status.Link_State = 5 : .Status.Last_RSSI = 200
             .Status.Current_Link_Partner = {&H42, 0, 0, &H53, 0, 0} : .Status.Num_of_Hops_To_AP = 1 : .Status.RadioModuleRev = "R2"
             .Meas.Chan1_Max = 24.5 : .Meas.Chan1_Min = 19.25 : .Meas.Chan2_Max = 55 : .Meas.Chan2_Min = 40
