@@ -292,7 +292,7 @@ Partial Public Class frmServer
                 blnIsInCriteria = True
             Else
                 ' Both ends of the range are inclusive.
-                If G5Log(i).dtVSC_TimeStamp >= dtpG5_From.Value And G5Log(i).dtVSC_TimeStamp <= dtpG5_To.Value Then
+                If G5Log(i).dtVSC_TimeStamp.ToLocalTime >= dtpG5_From.Value And G5Log(i).dtVSC_TimeStamp.ToLocalTime <= dtpG5_To.Value Then
                     blnIsInCriteria = True
                 Else
                     blnIsInCriteria = False
@@ -324,7 +324,7 @@ Partial Public Class frmServer
 
                     ' The first message of a unit counts as one received record only if it is a
                     ' data message; otherwise the counts start at 0.
-                    If G5Log(i).Command.StartsWith("10") Then
+                    If G5Log(i).Command.StartsWith("10") Or G5Log(i).Command.StartsWith("<VPCSTD") Then
                         dgvG5Log.Rows(indx).Cells("g5Log_Col_VSC_TS").Value = G5Log(i).dtVSC_TimeStamp
                         dgvG5Log.Rows(indx).Cells("g5Log_Col_VPX_RDG_TS").Value = G5Log(i).Data
                         dgvG5Log.Rows(indx).Cells("g5Log_Col_3").Value = 1 ' Recieved VSC Records

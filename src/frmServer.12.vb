@@ -92,7 +92,7 @@ Partial Public Class frmServer
                     If uintEPOCcheck < 300000000 Then
                         uintEPOCcheck = 0
                     End If
-                    If uintEPOCcheck > 800000000 Then 'additional check, valid EPOC time will always start with 3
+                    If uintEPOCcheck > &H3FFFFFFF Then 'additional check, valid EPOC time will always start with 3
                         uintEPOCcheck = 0
                     End If
                 Catch ex As Exception

@@ -76,7 +76,7 @@ Partial Public Class frmServer
                             If chkShowRCVBuffer.Checked = True Then
                                 Dim strRcvBuff As String = "RCV HEX: "
                                 Dim strRcvSTR As String = "RCV STR: "
-                                For i = intRcvBuffEndPtr To intRcvBuffEndPtr + intBytesRead
+                                For i = intRcvBuffEndPtr To intRcvBuffEndPtr + intBytesRead - 1
                                     strRcvBuff = strRcvBuff + " " + Format(.RCV_Buffer(i), "X2")
                                     If .RCV_Buffer(i) > 31 Then
                                         strRcvSTR = strRcvSTR & Chr(.RCV_Buffer(i))
@@ -155,7 +155,7 @@ Partial Public Class frmServer
                                 'we don't have enough room or the chars in the buffer to make a packet
                                 Exit Do
                             End If
-                            ReDim UtilitiesGALSALIX.SerialStream.RCV_PacketBytes(12 + bytDataLen)
+                            ReDim UtilitiesGALSALIX.SerialStream.RCV_PacketBytes(11 + bytDataLen)
                             For i = 0 To UtilitiesGALSALIX.SerialStream.RCV_PacketBytes.Length - 1
                                 UtilitiesGALSALIX.SerialStream.RCV_PacketBytes(i) = UtilitiesGALSALIX.SerialStream.RCV_Buffer(intRcvBuffStartPtr + i)
                             Next

@@ -52,7 +52,7 @@ Partial Public Class frmServer
             Call ClearGrids()
             panG5Log.Visible = False
             lblG5LogStatus.Visible = False
-            panStandardData.Visible = True
+            If lblAdvanced.Text = "Advanced" Then panStandardData.Visible = True
             gbTechConfigRF.Visible = False
             gbTechConfigWifi.Visible = False
             ' DoEvents lets the cleared serial number, grids and panels repaint before
@@ -210,7 +210,7 @@ Partial Public Class frmServer
 
                                 lblReadConfig.Visible = False
                                 PopulateGrids()  'Populate new VPx parms to Form0 Data Grids
-                                panStandardData.Visible = True
+                                If lblAdvanced.Text = "Advanced" Then panStandardData.Visible = True
                                 If VPx.Radio.Type = VPx.eRadioType.WiFi Then
                                     gbTechConfigWifi.Visible = True
                                     gbTechConfigRF.Visible = False

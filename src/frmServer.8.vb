@@ -289,9 +289,9 @@ Partial Public Class frmServer
       pbkdf2 = New Rfc2898DeriveBytes(SSID_String, Salt, 4096)
       Dim type As Type = GetType(Rfc2898DeriveBytes)
       ' The constructor rejects salts shorter than 8 bytes, so a zero salt is passed first and the
-      ' private m_salt field is then overwritten with the short bytes. If the field is not found,
-      ' GetField returns Nothing and SetValue throws.
+      ' private m_salt field (_salt under Mono) is then overwritten with the short bytes.
       Dim saltField As Reflection.FieldInfo = type.GetField("m_salt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.GetField)
+      If saltField Is Nothing Then saltField = type.GetField("_salt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.GetField)
       saltField.SetValue(pbkdf2, PassKey_Bytes)
     End If
 

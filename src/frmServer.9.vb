@@ -188,7 +188,7 @@ Partial Public Class frmServer
 
                 '-- Read lines from file and check for proper header
                 arrayLines = File.ReadAllLines(strFile)
-                If arrayLines(0) <> "VPx Configuration File" Then
+                If arrayLines.Length = 0 OrElse arrayLines(0) <> "VPx Configuration File" Then
                     MsgBox(strFile & " is not a valid VPx configuration file!", MsgBoxStyle.Critical, "Invalid File")
                     Exit Sub
                 Else
@@ -224,7 +224,7 @@ Partial Public Class frmServer
                                     ' written by save but never read back. They keep whatever
                                     ' InitGrids put there.
                                     For i = 2 To dgv_DEV_CFG.RowCount - 1
-                                        If strKey = dgv_DEV_CFG.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                        If strKey = dgv_DEV_CFG.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                             dgv_DEV_CFG.Rows(i).Cells(0).Value = strValue
                                         End If
                                     Next
@@ -263,7 +263,7 @@ Partial Public Class frmServer
                                     Else
                                         If bInvalidRadio = False Then
                                             For i = 0 To dgv_RADIO_CFG.RowCount - 1
-                                                If strKey = dgv_RADIO_CFG.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                                If strKey = dgv_RADIO_CFG.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                                     dgv_RADIO_CFG.Rows(i).Cells(0).Value = strValue
                                                 End If
                                             Next
@@ -289,7 +289,7 @@ Partial Public Class frmServer
                                         txtSourceAmps_1.Text = strValue
                                     End If
                                     For i = 0 To dgv_HW_CH1.RowCount - 1
-                                        If strKey = dgv_HW_CH1.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                        If strKey = dgv_HW_CH1.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                             dgv_HW_CH1.Rows(i).Cells(0).Value = strValue
                                         End If
                                     Next
@@ -309,7 +309,7 @@ Partial Public Class frmServer
                                         txtSourceAmps_2.Text = strValue
                                     End If
                                     For i = 0 To dgv_HW_CH2.RowCount - 1
-                                        If strKey = dgv_HW_CH2.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                        If strKey = dgv_HW_CH2.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                             dgv_HW_CH2.Rows(i).Cells(0).Value = strValue
                                         End If
                                     Next
@@ -340,7 +340,7 @@ Partial Public Class frmServer
                                     End If
 
                                     For i = 0 To dgv_User_CH1.RowCount - 1
-                                        If strKey = dgv_User_CH1.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                        If strKey = dgv_User_CH1.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                             dgv_User_CH1.Rows(i).Cells(0).Value = strValue
                                         End If
                                     Next
@@ -350,7 +350,7 @@ Partial Public Class frmServer
                                         cmbUoM_2.SelectedIndex = Val(strValue)
                                     End If
                                     For i = 0 To dgv_User_CH2.RowCount - 1
-                                        If strKey = dgv_User_CH2.Rows(i).HeaderCell.Value.ToString().Trim() Then
+                                        If strKey = dgv_User_CH2.Rows(i).HeaderCell.Value.ToString().Trim() AndAlso strValue <> "" Then
                                             dgv_User_CH2.Rows(i).Cells(0).Value = strValue
                                         End If
                                     Next

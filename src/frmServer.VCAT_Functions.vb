@@ -107,16 +107,13 @@ BadFormat:
         ' through BadLog.
         ReDim Preserve strTempLogStrings(nStringsAdded - 1)
 
-        ' Two records are needed because index 0 is not parsed by the loop below.
         If nStringsAdded < 2 Then GoTo BadLog
 
         ReDim G5Log(strTempLogStrings.Length - 1)
 
         Dim strTokens() As String
 
-        ' The loop starts at 1, so G5Log(0) keeps default values and the first expanded record is
-        ' never decoded.
-        For n = 1 To strTempLogStrings.Length - 1
+        For n = 0 To strTempLogStrings.Length - 1
             G5Log(n).strData = strTempLogStrings(n)
             strTokens = strTempLogStrings(n).Split(",")
             ' The trailing "Z" is removed so CDate, which uses the current culture, can parse the

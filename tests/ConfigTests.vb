@@ -40,6 +40,23 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
+    Public Sub Read_in_the_advanced_view_leaves_the_tabs_in_front()
+        Using dev As New StandIn("900")
+            Click("lblAdvanced_Click")
+            Click("butDevConfigRead_Click")
+            Run(Sub()
+                    Assert.Equal(5, frmServer.panAdvanced.Left)
+                    Assert.False(frmServer.panStandardData.Visible)
+                End Sub)
+            Click("butHideAdvanced_Click")
+            Run(Sub()
+                    Assert.True(frmServer.panStandardData.Visible)
+                    Assert.Equal("Advanced", frmServer.lblAdvanced.Text)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Apply_all_sends_what_the_grids_hold_and_a_read_shows_it()
         Using dev As New StandIn("900")
             Click("butDevConfigRead_Click")
@@ -122,6 +139,13 @@ Public Class ConfigTests
             Assert.Matches("PassPhrase=[0-9A-F]{64} ", stored)
             Assert.Contains("SSID=PlantNet ", stored)
             Assert.Equal("READ 16", dev.Lines(dev.Lines.IndexOf(stored) - 1))
+            ' An SSID under 8 characters is put in as the salt after the key maker is built.
+            Run(Sub()
+                    frmServer.dgv_RADIO_CFG(0, 5).Value = "Shop1"
+                    frmServer.dgv_RADIO_CFG(0, 6).Value = "secret-pass"
+                End Sub)
+            Click("butApplyWiFiOr900_Click")
+            Assert.Contains("SSID=Shop1 PassPhrase=C35A794DCE172035497EA5DD0544A0F3B1577E251F9B8101D7C0E6501A9BB3F9 ", dev.Last("STORED 25"))
         End Using
     End Sub
 
