@@ -50,6 +50,8 @@ Module MesaConversion
             dum1 = 0
 
         End If
+        ' Only the low three bytes are kept, so B3 stays 0-255.
+        dum1 = dum1 And &HFFFFFF
 
         ' Worked example: 70000 gives B3 = 1, B2 = 17 and B1 = 112, since 65536 + 17*256 + 112 =
         ' 70000.

@@ -367,12 +367,12 @@ Catch_Err:
                 ' Joined cycles are wake-ups minus join errors. Example: 20 wake-ups and 2 join
                 ' errors give 18 joins, shown as 90.00.
                 strA &= "WiFi Join Cnt: " & vbTab & (intDebugTotalXmitWakeUp - intDebugWiFiJoinErr).ToString & Environment.NewLine
-                strA &= "Join Success %: " & vbTab & Format$((100 * (intDebugTotalXmitWakeUp - intDebugWiFiJoinErr) / intDebugTotalXmitWakeUp), "F2") & Environment.NewLine
+                If intDebugTotalXmitWakeUp > 0 Then strA &= "Join Success %: " & vbTab & Format$((100 * (intDebugTotalXmitWakeUp - intDebugWiFiJoinErr) / intDebugTotalXmitWakeUp), "F2") & Environment.NewLine
             End If
             ' Example: 10 wake-ups with 2 first-try failures give 8 sent OK and 80.00 %. "F2"
-            ' formats with two decimals.
+            ' formats with two decimals. The percentages need a wake-up seen first.
             strA &= "Current Rdg. Sent OK:  " & vbTab & (intDebugTotalXmitWakeUp - intDebugTotalXmitsFirstTryFAIL).ToString & Environment.NewLine
-            strA &= "Current Rdg. Success %: " & vbTab & Format$(100 * ((intDebugTotalXmitWakeUp - intDebugTotalXmitsFirstTryFAIL) / intDebugTotalXmitWakeUp), "F2") & Environment.NewLine & Environment.NewLine
+            If intDebugTotalXmitWakeUp > 0 Then strA &= "Current Rdg. Success %: " & vbTab & Format$(100 * ((intDebugTotalXmitWakeUp - intDebugTotalXmitsFirstTryFAIL) / intDebugTotalXmitWakeUp), "F2") & Environment.NewLine & Environment.NewLine
             strA &= "Total Current Rdg. Xmit: " & vbTab & intDebugTotalXmitsFirstTry.ToString & Environment.NewLine
             strA &= "Current Rdg. ACKd: " & vbTab & (intDebugTotalXmitsFirstTryACKd).ToString & Environment.NewLine
             If intDebugTotalXmitsFirstTry > 0 Then strA &= "Current Rdg. % ACKd: " & vbTab & Format$(100 * (intDebugTotalXmitsFirstTryACKd / intDebugTotalXmitsFirstTry), "F2") & Environment.NewLine & Environment.NewLine

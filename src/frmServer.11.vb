@@ -107,9 +107,9 @@ Partial Public Class frmServer
                             G5Log(nCount).strData = strTempText
                         End If
 
-                        ' These are the same header bytes ValidateG5Log checks (&H47, &H35); the
-                        ' line needs at least two tokens.
-                        If DataBytes(0) = 71 And DataBytes(1) = 53 Then
+                        ' These are the same header bytes ValidateG5Log checks (&H47, &H35); a
+                        ' line of fewer than three tokens is "N/A".
+                        If DataBytes.Length > 2 AndAlso DataBytes(0) = 71 AndAlso DataBytes(1) = 53 Then
                             G5Log(nCount).Command = Format(DataBytes(2), "X2")
                             G5Log(nCount).strSN = ""
                             ' SN is bytes 4-7 read low byte first and shown as 8 hex digits, e.g.
@@ -212,12 +212,15 @@ Partial Public Class frmServer
                 dtpG5_To.MinDate = New Date(633979008000000000)
                 dtpG5_To.MaxDate = New Date(662380416000000000)
                 ' A one-minute margin on each side keeps the first and last entries selectable.
-                dtpG5_From.MinDate = DateAdd(DateInterval.Minute, -1, dtFirst)
-                dtpG5_From.MaxDate = DateAdd(DateInterval.Minute, 1, dtLast)
-                dtpG5_From.Value = dtFirst
-                dtpG5_To.MinDate = DateAdd(DateInterval.Minute, -1, dtFirst)
-                dtpG5_To.MaxDate = DateAdd(DateInterval.Minute, 1, dtLast)
-                dtpG5_To.Value = dtLast
+                ' A file without log lines has no range to set.
+                If Not blnFirst Then
+                    dtpG5_From.MinDate = DateAdd(DateInterval.Minute, -1, dtFirst)
+                    dtpG5_From.MaxDate = DateAdd(DateInterval.Minute, 1, dtLast)
+                    dtpG5_From.Value = dtFirst
+                    dtpG5_To.MinDate = DateAdd(DateInterval.Minute, -1, dtFirst)
+                    dtpG5_To.MaxDate = DateAdd(DateInterval.Minute, 1, dtLast)
+                    dtpG5_To.Value = dtLast
+                End If
                 dtpG5_From.Enabled = False
                 dtpG5_To.Enabled = False
                 dtpG5_From.Visible = True
@@ -326,7 +329,7 @@ Partial Public Class frmServer
                     ' data message; otherwise the counts start at 0.
                     If G5Log(i).Command.StartsWith("10") Or G5Log(i).Command.StartsWith("<VPCSTD") Then
                         dgvG5Log.Rows(indx).Cells("g5Log_Col_VSC_TS").Value = G5Log(i).dtVSC_TimeStamp
-                        dgvG5Log.Rows(indx).Cells("g5Log_Col_VPX_RDG_TS").Value = G5Log(i).Data
+                        dgvG5Log.Rows(indx).Cells("g5Log_Col_VPX_RDG_TS").Value = G5Log(i).Data.dtTimeStamp
                         dgvG5Log.Rows(indx).Cells("g5Log_Col_3").Value = 1 ' Recieved VSC Records
                     End If
                     g5Log_LinkPartner.Visible = True
@@ -434,9 +437,10 @@ Partial Public Class frmServer
                             Dim strFieldValue As Integer
                             For j = 0 To 7
                                 If (j * 24 + 8) < strTemp.Length Then
-                                    ' Each AP entry is 24 characters, i.e. 8 bytes; an entry
-                                    ' starting "ff ff ff ff" is an empty slot and is not counted.
-                                    strAP_Line = strTemp.Substring((j * 24), 24)
+                                    ' Each AP entry is 24 characters, i.e. 8 bytes (the last one 23,
+                                    ' with no space after it); an entry starting "ff ff ff ff" is an
+                                    ' empty slot and is not counted.
+                                    strAP_Line = strTemp.Substring((j * 24), Math.Min(24, strTemp.Length - j * 24))
                                     If Not (strAP_Line.StartsWith("ff ff ff ff")) Then
                                         nAP_Count += 1
                                         ' The AP SN is the first four bytes in reverse order, e.g.

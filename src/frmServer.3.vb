@@ -175,10 +175,10 @@ Null:
                     ' flag is never cleared, so every later line is parsed.
                     If StreamData(cnt).Contains("WiFi") Then bnlWIFI = True
                     If StreamData(cnt).Contains("=") And bnlWIFI = True Then
-                        ' Only the text between the first and second '=' is taken as the value.
-                        ' Names not listed below are ignored.
+                        ' The text after the first '=' is the value. Names not listed below are
+                        ' ignored.
                         StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
-                        FileText = StreamData(cnt).Split(CType("=", Char))(1).Trim
+                        FileText = StreamData(cnt).Split({CType("=", Char)}, 2)(1).Trim
 
 
                         Select Case StrFieldName
@@ -305,7 +305,7 @@ Null:
                     If StreamData(cnt).Contains("900") Or StreamData(cnt).Contains("868") Then bnl900 = True
                     If StreamData(cnt).Contains("=") And bnl900 = True Then
                         StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
-                        FileText = StreamData(cnt).Split(CType("=", Char))(1).Trim
+                        FileText = StreamData(cnt).Split({CType("=", Char)}, 2)(1).Trim
 
 
                         Select Case StrFieldName

@@ -233,11 +233,11 @@ Partial Public Class frmServer
                 If SerialStream.Data.Count > 20 Then
                     Dim retString As String = "AP SN   " & vbTab & vbTab & "Net ID" & vbTab & vbTab & "Hop Cnt." & vbTab & vbTab & "VPx #" & vbTab & vbTab & "Beacon #" & Environment.NewLine
                     Dim idx As Integer
-                    For idx = 0 To 7
-                        ' Eight records of 8 bytes each: bytes 0-3 are the AP serial, byte 4 the
-                        ' net ID, 5 the hop count, 6 the VPx count, and 7 the beacon number in its
-                        ' low three bits. Record 2 starts at byte 16, and its beacon byte is byte
-                        ' 23.
+                    For idx = 0 To Math.Min(7, SerialStream.Data.Count \ 8 - 1)
+                        ' Up to eight whole records of 8 bytes each: bytes 0-3 are the AP serial,
+                        ' byte 4 the net ID, 5 the hop count, 6 the VPx count, and 7 the beacon
+                        ' number in its low three bits. Record 2 starts at byte 16, and its beacon
+                        ' byte is byte 23.
                         retString = retString & Format(BitConverter.ToUInt32(SerialStream.Data, 0 + idx * 8), "X8") & vbTab
                         retString = retString & Format(SerialStream.Data(4 + idx * 8), "X2") & vbTab & vbTab
                         retString = retString & SerialStream.Data(5 + idx * 8).ToString.Trim & vbTab & vbTab

@@ -5,6 +5,8 @@ Partial Public Class frmServer
 
     Private Const BAUD_QUAROTRA_19K As Integer = 19200
     Friend WithEvents chkQuarotraRS485 As System.Windows.Forms.CheckBox
+    ' Set while a reopen of the port has failed and left it closed, so that the next tick retries.
+    Private blnReopenFailed As Boolean
 
     Private Sub tmrSerial_Tick(sender As Object, e As EventArgs) Handles tmrSerial.Tick
         lblDateAndTime.Text = Now.ToString
@@ -19,7 +21,7 @@ Partial Public Class frmServer
         If chkLinxSniffer.Checked Then
             intSP_BaudRate = BAUD_LINX_57K
         End If
-        If SerialPort.IsOpen Then
+        If SerialPort.IsOpen Or blnReopenFailed Then
             ' Changing the port name or baud rate in the UI takes effect on the next tick by
             ' closing and reopening the port.
             If (SerialPort.PortName <> cmbCOM_Port.Text) Or (SerialPort.IsOpen = False) Or (intSP_BaudRate <> SerialPort.BaudRate) Then
@@ -31,8 +33,10 @@ Partial Public Class frmServer
                     SerialPort.DataBits = 8
                     SerialPort.StopBits = IO.Ports.StopBits.One
                     SerialPort.Open()
+                    blnReopenFailed = False
                 Catch ex As Exception
                     ' The timer has not been disabled yet, so the next tick retries the reopen.
+                    blnReopenFailed = True
                     Exit Sub
                 End Try
             End If
@@ -88,7 +92,7 @@ Partial Public Class frmServer
                                 txtSerialDataAppendText(strRcvSTR)
                             Else  'search for FAULT or ERROR from direct commands
                                 If intBytesRead > 4 Then '3 characters and a CR, minimum
-                                    For i = 0 To intRcvBuffEndPtr + intBytesRead - 2  'search for FAU or ERR
+                                    For i = intRcvBuffEndPtr To intRcvBuffEndPtr + intBytesRead - 2  'search for FAU or ERR in the new bytes
                                         If ((.RCV_Buffer(i + 0) = 70 And .RCV_Buffer(i + 1) = 65 And .RCV_Buffer(i + 2) = 84) Or (.RCV_Buffer(i + 0) = 69 And .RCV_Buffer(i + 1) = 82 And .RCV_Buffer(i + 2) = 82)) Then
                                             Dim strError As String = ""
                                             For j = i To intRcvBuffEndPtr + intBytesRead - 2
@@ -161,10 +165,10 @@ Partial Public Class frmServer
                             Next
                             blnAtLeast1HB = ProcessG5_Msg()
 
-                            ' The next search starts one byte past the packet start plus its
-                            ' payload length, not past the full 12-byte overhead. A return of 0
-                            ' means no further header, so the buffer is emptied.
-                            intRcvBuffStartPtr = GetNextG5(intRcvBuffStartPtr + 1 + bytDataLen)
+                            ' The next search starts past the whole packet, its payload and the
+                            ' 12-byte overhead. A return of 0 means no further header, so the
+                            ' buffer is emptied.
+                            intRcvBuffStartPtr = GetNextG5(intRcvBuffStartPtr + 12 + bytDataLen)
                             If intRcvBuffStartPtr = 0 Then
                                 intRcvBuffEndPtr = 0
                                 Exit Do

@@ -259,7 +259,8 @@ Show_Error:
             ' together from this button.
             tmrGetData.Enabled = False
 
-            If Not (SerialPort.IsOpen) Then Exit Sub
+            ' The form's start only arms the timer; a click of the button also opens a closed port.
+            If Not (SerialPort.IsOpen) And sender IsNot butListen Then Exit Sub
             Dim rate As Integer = BAUD_VPX_115K 'VPx Baud Rate
             If chkQuarotraRS485.Checked Then
                 rate = BAUD_AMEGA_19K
@@ -418,9 +419,9 @@ ErrorHandle:
     Private Sub tmrGetData_Tick(sender As Object, e As EventArgs) Handles tmrGetData.Tick
 
         ' The box holds seconds. Val reads the leading number, so "2.5" gives 2500 ms. The new
-        ' interval applies from the next tick. Empty or non-numeric text gives 0, which
-        ' Timer.Interval does not accept.
-        tmrGetData.Interval = Val(txtGetDataInterval.Text) * 1000
+        ' interval applies from the next tick. Empty, non-numeric or zero text keeps the last
+        ' interval, as Timer.Interval takes no 0.
+        If Val(txtGetDataInterval.Text) > 0 Then tmrGetData.Interval = Val(txtGetDataInterval.Text) * 1000
         ' Command 0 is sent with no ACK wait and no retry, and no reply is read here.
         UtilitiesGALSALIX.SerialStream.Command = 0
         UtilitiesGALSALIX.SerialStream.DataLength = 0

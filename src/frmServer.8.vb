@@ -617,7 +617,7 @@ Derr:
     Else
       ' check to see if this binary file is no more than 12 characters for the gneric we will use
       If BinaryFileName.Length > 12 Then
-        MsgBox(lblUploadProgress.Text, MsgBoxStyle.OkOnly, "Invalid Image Filename")
+        MsgBox("The image file name (" & BinaryFileName & ") must be no more than 12 characters long!", MsgBoxStyle.OkOnly, "Invalid Image Filename")
         blnFileIsOk = False
       End If
     End If

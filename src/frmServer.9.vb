@@ -208,14 +208,14 @@ Partial Public Class frmServer
                             strSection = arrayLines(lines)
                         End If
                         If arrayLines(lines).Contains("=") = True Then
-                            ' Only the text between the first and second "=" is kept, so a value
-                            ' containing "=" loads truncated. Brackets and surrounding spaces are
-                            ' stripped from the key, and the value is trimmed.
+                            ' The value is all the text after the first "=". Brackets and
+                            ' surrounding spaces are stripped from the key, and the value is
+                            ' trimmed.
                             strKey = arrayLines(lines).Split("=").ElementAt(0).Trim()
                             strKey = strKey.Replace("[", "")
                             strKey = strKey.Replace("]", "")
                             strKey = strKey.Trim()
-                            strValue = arrayLines(lines).Split("=").ElementAt(1).Trim()
+                            strValue = arrayLines(lines).Split({CType("=", Char)}, 2).ElementAt(1).Trim()
 
                             Select Case strSection
                                 '-------------------- DEVICE configuration file items
@@ -416,7 +416,7 @@ Partial Public Class frmServer
     End Sub
 
     Private Sub butEnableSourceCurrent_Click(sender As System.Object, e As System.EventArgs) Handles butEnableSourceCurrent.Click
-        ' Any error jumps to EXIT_SUB, so the wait cursor is always reset.
+        ' Any error jumps to EXIT_SUB, where it is shown, so the wait cursor is always reset.
         On Error GoTo EXIT_SUB
         Me.Cursor = Cursors.WaitCursor
         SerialStream.Data = {10}    '--Data Byte #0 = 0x0A  (10), Enable Source Current on ISA100 listed Sensors
@@ -425,6 +425,7 @@ Partial Public Class frmServer
         SerialStream.Serialize()
         SerialStream.Transmit()
 EXIT_SUB:
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm. Error")
         Me.Cursor = Cursors.Default
     End Sub
 

@@ -530,6 +530,7 @@ Bad_Call:
 
         Dim bAbort As Boolean = False
         Dim nTotalImageFiles As Integer = 0
+        Dim nImageFile As Integer = 0
         For i = 0 To strFilesToUpload.Count - 1
             If strFilesToUpload(i).EndsWith(".lcd") Or strFilesToUpload(i).EndsWith(".fnt") Then
                 nTotalImageFiles += 1
@@ -537,8 +538,9 @@ Bad_Call:
         Next
         For i = 0 To strFilesToUpload.Count - 1
             If strFilesToUpload(i).EndsWith(".lcd") Or strFilesToUpload(i).EndsWith(".fnt") Then
+                nImageFile += 1
                 If FileImport(strFilesToUpload(i), False) Then
-                    lblUploadProgress.Text = "Processing " & (i + 1).ToString & " of " & nTotalImageFiles.ToString & ":  " & BinaryFileName
+                    lblUploadProgress.Text = "Processing " & nImageFile.ToString & " of " & nTotalImageFiles.ToString & ":  " & BinaryFileName
                     lblUploadProgress.Refresh()
 
                     ' The request is 4 bytes of file size, then the low 2 bytes of the CRC, then
@@ -582,7 +584,7 @@ Bad_Call:
             End If
         Next
 
-        If strFilesToUpload.Count > 2 Then
+        If strFilesToUpload.Count > 1 Then
             If Not bAbort Then
                 lblUploadProgress.Text = "All Files Uploaded OK"
             End If
@@ -599,9 +601,10 @@ Bad_Call:
 
         Exit Sub
 
-' Only the cursor is reset; lblUploadProgress keeps its last text.
+' The cursor is reset and lblUploadProgress tells of the error.
 ReadError:
         Cursor = Cursors.Default
+        lblUploadProgress.Text = "Upload Error:  " & Err.Description
 
     End Sub
 
