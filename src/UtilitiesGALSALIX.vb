@@ -175,7 +175,7 @@ Module UtilitiesGALSALIX
         Public RCV_Buffer(4096) As Byte
         Public RCV_PacketBytes() As Byte = {}
 
-        Public Sub Initialialize()
+        Public Sub Initialize()
             Command = Commands.None
             Data = {}
             DataLength = 0

@@ -263,36 +263,34 @@ Partial Public Class frmServer
 
 
   Private Function CalcHash() As String
-    Dim PassKey As String = dgv_RADIO_CFG.Item(0, 5).Value          ' read ssid
-    Dim SSID As String = dgv_RADIO_CFG.Item(0, 6).Value             ' read password
+    Dim SSID As String = dgv_RADIO_CFG.Item(0, 5).Value          ' read ssid
+    Dim PassKey As String = dgv_RADIO_CFG.Item(0, 6).Value             ' read password
     'if wifi is being used, then use HASH is TRUE
     '
     ' run HASH expression here
     '
 
-    Dim PassKey_Bytes As Byte() = System.Text.ASCIIEncoding.ASCII.GetBytes(PassKey)     ' Get Ascii Bytes
-
-    Dim SSID_String As String = SSID
+    Dim SSID_Bytes As Byte() = System.Text.ASCIIEncoding.ASCII.GetBytes(SSID)     ' Get Ascii Bytes
 
     Dim pbkdf2 As Rfc2898DeriveBytes
 
-    If PassKey_Bytes.Length >= 8 Then
-      ' PBKDF2 with 4096 iterations. The row 6 value is the password argument and the row 5 bytes
-      ' are the salt, whatever the local names say.
-      pbkdf2 = New Rfc2898DeriveBytes(SSID_String, PassKey_Bytes, 4096)
+    If SSID_Bytes.Length >= 8 Then
+      ' PBKDF2 with 4096 iterations: the pass phrase is the password and the SSID bytes are the
+      ' salt.
+      pbkdf2 = New Rfc2898DeriveBytes(PassKey, SSID_Bytes, 4096)
     Else
       Dim Salt(7) As Byte
       For i = 0 To 7
         Salt(i) = 0
       Next
 
-      pbkdf2 = New Rfc2898DeriveBytes(SSID_String, Salt, 4096)
+      pbkdf2 = New Rfc2898DeriveBytes(PassKey, Salt, 4096)
       Dim type As Type = GetType(Rfc2898DeriveBytes)
       ' The constructor rejects salts shorter than 8 bytes, so a zero salt is passed first and the
       ' private m_salt field (_salt under Mono) is then overwritten with the short bytes.
       Dim saltField As Reflection.FieldInfo = type.GetField("m_salt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.GetField)
       If saltField Is Nothing Then saltField = type.GetField("_salt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.GetField)
-      saltField.SetValue(pbkdf2, PassKey_Bytes)
+      saltField.SetValue(pbkdf2, SSID_Bytes)
     End If
 
     ' 32 derived bytes give 64 uppercase hex digits once the dashes are removed, e.g. "1A-2B-..."
@@ -535,19 +533,19 @@ Partial Public Class frmServer
 
     ' Calibration runs only once. Later uploads reuse the stored count.
     If int1mS_CNT = 0 Then          'calibrate a 1mS counter delay
-      Dim zz As Double = DateAndTime.Timer      ' start time
-      Dim zzmax As Double = 10000000.0
+      Dim dblElapsed As Double = DateAndTime.Timer      ' start time
+      Dim dblSteps As Double = 10000000.0
       ' Empty busy loop of 10,000,000 steps, timed to find how many steps make one millisecond.
       ' For example, 50 mS gives int1mS_CNT = 200,000.
-      For zzz As Double = 0 To zzmax
+      For dblStep As Double = 0 To dblSteps
       Next
-      zz = (DateAndTime.Timer - zz) * 1000.0
+      dblElapsed = (DateAndTime.Timer - dblElapsed) * 1000.0
       ' A floor of 2 mS stops a zero or tiny elapsed time from dividing by zero or giving a huge
       ' count.
-      If zz < 2.0 Then
-        zz = 2.0
+      If dblElapsed < 2.0 Then
+        dblElapsed = 2.0
       End If
-      int1mS_CNT = CLng(zzmax / zz)
+      int1mS_CNT = CLng(dblSteps / dblElapsed)
     End If
 
     ' Start transmitting the image file
@@ -571,7 +569,7 @@ Partial Public Class frmServer
       End If
       ' The per-byte delay is about 1/8 mS, or 1/10 mS for a screen write. With 200,000 steps per
       ' mS that is 25,000 or 20,000 steps.
-      For zzz As Double = 0 To int1mS_CNT / MULT_MINISCRIP
+      For dblStep As Double = 0 To int1mS_CNT / MULT_MINISCRIP
       Next
     Next
     Me.Cursor = Cursors.Default

@@ -8,7 +8,7 @@ Partial Class frmServer
     Friend WithEvents lblCOM_Port As System.Windows.Forms.Label
     Friend WithEvents cmbCOM_Port As System.Windows.Forms.ComboBox
     Friend WithEvents butStartComm As System.Windows.Forms.Button
-    Friend WithEvents tpgCH2Config As System.Windows.Forms.TabControl
+    Friend WithEvents Tab_Config As System.Windows.Forms.TabControl
     Friend WithEvents tpgConfigDevice As System.Windows.Forms.TabPage
     Friend WithEvents tpgCH1Config As System.Windows.Forms.TabPage
     Friend WithEvents rb_None As System.Windows.Forms.RadioButton
@@ -20,7 +20,7 @@ Partial Class frmServer
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents dgv_RADIO_CFG As System.Windows.Forms.DataGridView
     Friend WithEvents gb_CFG_DEV As System.Windows.Forms.GroupBox
-    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tpgUserConfig As System.Windows.Forms.TabPage
     Friend WithEvents gbUser_CH1 As System.Windows.Forms.GroupBox
     Friend WithEvents dgv_User_CH1 As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn

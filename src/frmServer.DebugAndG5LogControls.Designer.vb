@@ -43,7 +43,7 @@ Partial Class frmServer
     Friend WithEvents Label55 As System.Windows.Forms.Label
     Friend WithEvents txtDebugStats As System.Windows.Forms.TextBox
     Friend WithEvents Label58 As System.Windows.Forms.Label
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents butResetStats As System.Windows.Forms.Button
     Friend WithEvents chkAmegaRS485 As System.Windows.Forms.CheckBox
     Friend WithEvents chkLinxSniffer As System.Windows.Forms.CheckBox
     Friend WithEvents chkUseWifiHash As System.Windows.Forms.CheckBox

@@ -49,7 +49,7 @@ Partial Class frmServer
         Me.chkLinxSniffer = New System.Windows.Forms.CheckBox()
         Me.chkQuarotraRS485 = New System.Windows.Forms.CheckBox()
         Me.Label58 = New System.Windows.Forms.Label()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.butResetStats = New System.Windows.Forms.Button()
         Me.txtDebugStats = New System.Windows.Forms.TextBox()
         Me.gbDateTimeConvert = New System.Windows.Forms.GroupBox()
         Me.Label57 = New System.Windows.Forms.Label()
@@ -113,7 +113,7 @@ Partial Class frmServer
         Me.butCFG_Save = New System.Windows.Forms.Button()
         Me.butCFGSetTime = New System.Windows.Forms.Button()
         Me.butCFG_Open = New System.Windows.Forms.Button()
-        Me.tpgCH2Config = New System.Windows.Forms.TabControl()
+        Me.Tab_Config = New System.Windows.Forms.TabControl()
         Me.tpgConfigDevice = New System.Windows.Forms.TabPage()
         Me.chkUseWifiHash = New System.Windows.Forms.CheckBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
@@ -161,7 +161,7 @@ Partial Class frmServer
         Me.dgv_HW_CH2 = New System.Windows.Forms.DataGridView()
         Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.butApplyHW = New System.Windows.Forms.Button()
-        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.tpgUserConfig = New System.Windows.Forms.TabPage()
         Me.rbUserAlarmSuppressAudibleAndLED = New System.Windows.Forms.RadioButton()
         Me.rbUserAlarmSuppressAudibleOnly = New System.Windows.Forms.RadioButton()
         Me.rbUserAlarmSuppressNone = New System.Windows.Forms.RadioButton()
@@ -304,7 +304,7 @@ Partial Class frmServer
         Me.gbVerbosityMain.SuspendLayout()
         Me.gbVerbosityCustom.SuspendLayout()
         Me.tpgConfig.SuspendLayout()
-        Me.tpgCH2Config.SuspendLayout()
+        Me.Tab_Config.SuspendLayout()
         Me.tpgConfigDevice.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
         CType(Me.dgv_RADIO_CFG, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -315,7 +315,7 @@ Partial Class frmServer
         CType(Me.dgv_HW_CH1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox3.SuspendLayout()
         CType(Me.dgv_HW_CH2, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.TabPage1.SuspendLayout()
+        Me.tpgUserConfig.SuspendLayout()
         Me.gbUser_CH1.SuspendLayout()
         CType(Me.dgv_User_CH1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox2.SuspendLayout()
@@ -357,7 +357,7 @@ Partial Class frmServer
         Me.tpgDiagnostics.Controls.Add(Me.chkLinxSniffer)
         Me.tpgDiagnostics.Controls.Add(Me.chkQuarotraRS485)
         Me.tpgDiagnostics.Controls.Add(Me.Label58)
-        Me.tpgDiagnostics.Controls.Add(Me.Button1)
+        Me.tpgDiagnostics.Controls.Add(Me.butResetStats)
         Me.tpgDiagnostics.Controls.Add(Me.txtDebugStats)
         Me.tpgDiagnostics.Controls.Add(Me.gbDateTimeConvert)
         Me.tpgDiagnostics.Controls.Add(Me.chkWithTimeStamp)
@@ -425,15 +425,15 @@ Partial Class frmServer
         Me.Label58.Text = "Comm. Stats:"
         Me.Label58.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'Button1
+        'butResetStats
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(625, 551)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(128, 26)
-        Me.Button1.TabIndex = 59
-        Me.Button1.Text = "Reset Stats"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.butResetStats.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.butResetStats.Location = New System.Drawing.Point(625, 551)
+        Me.butResetStats.Name = "butResetStats"
+        Me.butResetStats.Size = New System.Drawing.Size(128, 26)
+        Me.butResetStats.TabIndex = 59
+        Me.butResetStats.Text = "Reset Stats"
+        Me.butResetStats.UseVisualStyleBackColor = True
         '
         'txtDebugStats
         '
@@ -1043,7 +1043,7 @@ Partial Class frmServer
         Me.tpgConfig.Controls.Add(Me.butCFG_Save)
         Me.tpgConfig.Controls.Add(Me.butCFGSetTime)
         Me.tpgConfig.Controls.Add(Me.butCFG_Open)
-        Me.tpgConfig.Controls.Add(Me.tpgCH2Config)
+        Me.tpgConfig.Controls.Add(Me.Tab_Config)
         Me.tpgConfig.Location = New System.Drawing.Point(4, 22)
         Me.tpgConfig.Name = "tpgConfig"
         Me.tpgConfig.Padding = New System.Windows.Forms.Padding(3)
@@ -1088,18 +1088,18 @@ Partial Class frmServer
         Me.butCFG_Open.Text = "Import Config."
         Me.butCFG_Open.UseVisualStyleBackColor = True
         '
-        'tpgCH2Config
+        'Tab_Config
         '
-        Me.tpgCH2Config.Controls.Add(Me.tpgConfigDevice)
-        Me.tpgCH2Config.Controls.Add(Me.tpgCH1Config)
-        Me.tpgCH2Config.Controls.Add(Me.TabPage1)
-        Me.tpgCH2Config.Controls.Add(Me.tpgSwitchConfig)
-        Me.tpgCH2Config.Controls.Add(Me.tpgHW_Cal)
-        Me.tpgCH2Config.Location = New System.Drawing.Point(6, 6)
-        Me.tpgCH2Config.Name = "tpgCH2Config"
-        Me.tpgCH2Config.SelectedIndex = 0
-        Me.tpgCH2Config.Size = New System.Drawing.Size(718, 529)
-        Me.tpgCH2Config.TabIndex = 0
+        Me.Tab_Config.Controls.Add(Me.tpgConfigDevice)
+        Me.Tab_Config.Controls.Add(Me.tpgCH1Config)
+        Me.Tab_Config.Controls.Add(Me.tpgUserConfig)
+        Me.Tab_Config.Controls.Add(Me.tpgSwitchConfig)
+        Me.Tab_Config.Controls.Add(Me.tpgHW_Cal)
+        Me.Tab_Config.Location = New System.Drawing.Point(6, 6)
+        Me.Tab_Config.Name = "Tab_Config"
+        Me.Tab_Config.SelectedIndex = 0
+        Me.Tab_Config.Size = New System.Drawing.Size(718, 529)
+        Me.Tab_Config.TabIndex = 0
         '
         'tpgConfigDevice
         '
@@ -1704,27 +1704,27 @@ Partial Class frmServer
         Me.butApplyHW.Text = "APPLY Hardware Config."
         Me.butApplyHW.UseVisualStyleBackColor = True
         '
-        'TabPage1
+        'tpgUserConfig
         '
-        Me.TabPage1.Controls.Add(Me.rbUserAlarmSuppressAudibleAndLED)
-        Me.TabPage1.Controls.Add(Me.rbUserAlarmSuppressAudibleOnly)
-        Me.TabPage1.Controls.Add(Me.rbUserAlarmSuppressNone)
-        Me.TabPage1.Controls.Add(Me.Label28)
-        Me.TabPage1.Controls.Add(Me.txtUserALARM_XMIT)
-        Me.TabPage1.Controls.Add(Me.Label29)
-        Me.TabPage1.Controls.Add(Me.butApplyUSER)
-        Me.TabPage1.Controls.Add(Me.Label25)
-        Me.TabPage1.Controls.Add(Me.txtUserSTD_XMIT)
-        Me.TabPage1.Controls.Add(Me.Label27)
-        Me.TabPage1.Controls.Add(Me.gbUser_CH1)
-        Me.TabPage1.Controls.Add(Me.GroupBox2)
-        Me.TabPage1.Location = New System.Drawing.Point(4, 22)
-        Me.TabPage1.Name = "TabPage1"
-        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
-        Me.TabPage1.Size = New System.Drawing.Size(710, 503)
-        Me.TabPage1.TabIndex = 2
-        Me.TabPage1.Text = "   User Config   "
-        Me.TabPage1.UseVisualStyleBackColor = True
+        Me.tpgUserConfig.Controls.Add(Me.rbUserAlarmSuppressAudibleAndLED)
+        Me.tpgUserConfig.Controls.Add(Me.rbUserAlarmSuppressAudibleOnly)
+        Me.tpgUserConfig.Controls.Add(Me.rbUserAlarmSuppressNone)
+        Me.tpgUserConfig.Controls.Add(Me.Label28)
+        Me.tpgUserConfig.Controls.Add(Me.txtUserALARM_XMIT)
+        Me.tpgUserConfig.Controls.Add(Me.Label29)
+        Me.tpgUserConfig.Controls.Add(Me.butApplyUSER)
+        Me.tpgUserConfig.Controls.Add(Me.Label25)
+        Me.tpgUserConfig.Controls.Add(Me.txtUserSTD_XMIT)
+        Me.tpgUserConfig.Controls.Add(Me.Label27)
+        Me.tpgUserConfig.Controls.Add(Me.gbUser_CH1)
+        Me.tpgUserConfig.Controls.Add(Me.GroupBox2)
+        Me.tpgUserConfig.Location = New System.Drawing.Point(4, 22)
+        Me.tpgUserConfig.Name = "tpgUserConfig"
+        Me.tpgUserConfig.Padding = New System.Windows.Forms.Padding(3)
+        Me.tpgUserConfig.Size = New System.Drawing.Size(710, 503)
+        Me.tpgUserConfig.TabIndex = 2
+        Me.tpgUserConfig.Text = "   User Config   "
+        Me.tpgUserConfig.UseVisualStyleBackColor = True
         '
         'rbUserAlarmSuppressAudibleAndLED
         '
@@ -3182,7 +3182,7 @@ Partial Class frmServer
         Me.gbVerbosityCustom.ResumeLayout(False)
         Me.gbVerbosityCustom.PerformLayout()
         Me.tpgConfig.ResumeLayout(False)
-        Me.tpgCH2Config.ResumeLayout(False)
+        Me.Tab_Config.ResumeLayout(False)
         Me.tpgConfigDevice.ResumeLayout(False)
         Me.tpgConfigDevice.PerformLayout()
         Me.GroupBox1.ResumeLayout(False)
@@ -3197,8 +3197,8 @@ Partial Class frmServer
         Me.GroupBox3.ResumeLayout(False)
         Me.GroupBox3.PerformLayout()
         CType(Me.dgv_HW_CH2, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.TabPage1.ResumeLayout(False)
-        Me.TabPage1.PerformLayout()
+        Me.tpgUserConfig.ResumeLayout(False)
+        Me.tpgUserConfig.PerformLayout()
         Me.gbUser_CH1.ResumeLayout(False)
         CType(Me.dgv_User_CH1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox2.ResumeLayout(False)

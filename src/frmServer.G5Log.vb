@@ -434,7 +434,7 @@ Partial Public Class frmServer
                             End If
                             Dim strAP_Line As String
                             Dim nAP_Count As Integer = 0
-                            Dim strFieldValue As Integer
+                            Dim intLinkBeacon As Integer
                             For j = 0 To 7
                                 If (j * 24 + 8) < strTemp.Length Then
                                     ' Each AP entry is 24 characters, i.e. 8 bytes (the last one 23,
@@ -454,9 +454,9 @@ Partial Public Class frmServer
                                             ' entry; only its low 3 bits are kept, e.g. "0d" = 13,
                                             ' 13 And 7 = 5.
                                             Dim strFieldBytes = strTemp.Substring(21, 2)
-                                            strFieldValue = Val("&H" & strFieldBytes)
-                                            strFieldValue = strFieldValue And 7
-                                            dgvG5Log.Rows(indxLinkParner).Cells("g5Log_LinkBeacon").Value = strFieldValue
+                                            intLinkBeacon = Val("&H" & strFieldBytes)
+                                            intLinkBeacon = intLinkBeacon And 7
+                                            dgvG5Log.Rows(indxLinkParner).Cells("g5Log_LinkBeacon").Value = intLinkBeacon
                                         End If
                                     End If
                                 End If

@@ -131,7 +131,7 @@ Partial Public Class frmServer
     ''' Clears every transmission counter and the link partner list together, so later statistics
     ''' start from zero.
     ''' </summary>
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+    Private Sub butResetStats_Click(sender As System.Object, e As System.EventArgs) Handles butResetStats.Click
         '###################################################
         'this was for debugging, creates practically no point to ever do this anymore 4/6/16
 

@@ -59,7 +59,7 @@ Partial Public Class frmServer
 
         '----Initialize the VPx Configuration data structure and the SerialStream Object data structure
         Call VPx.Initialize()
-        Call SerialStream.Initialialize()
+        Call SerialStream.Initialize()
 
         Dim dtLocalTime As Date
 
@@ -145,7 +145,7 @@ Null:
         Dim StrFieldName As String
         Dim strFieldvalue As String
         Dim cnt As Integer
-        Dim bnlWIFI As Boolean = False
+        Dim blnWiFi As Boolean = False
 
         OpenFileDialog1.InitialDirectory = strInitialDirectory  ' "C:\"
         OpenFileDialog1.Title = "Open VPx Wifi Configuration File"
@@ -173,8 +173,8 @@ Null:
                     ' key = value lines count only from the first line containing "WiFi"
                     ' (case-sensitive) onward; the header written by Tech_WiFi_Save has it. The
                     ' flag is never cleared, so every later line is parsed.
-                    If StreamData(cnt).Contains("WiFi") Then bnlWIFI = True
-                    If StreamData(cnt).Contains("=") And bnlWIFI = True Then
+                    If StreamData(cnt).Contains("WiFi") Then blnWiFi = True
+                    If StreamData(cnt).Contains("=") And blnWiFi = True Then
                         ' The text after the first '=' is the value. Names not listed below are
                         ' ignored.
                         StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
@@ -276,7 +276,7 @@ Null:
         Dim StrFieldName As String
         Dim strFieldvalue As String
         Dim cnt As Integer
-        Dim bnl900 As Boolean = False
+        Dim bln900 As Boolean = False
         OpenFileDialog1.InitialDirectory = strInitialDirectory
         OpenFileDialog1.Title = "Open VPx 900MHz Configuration File"
 
@@ -302,8 +302,8 @@ Null:
                     ' Parsing starts at the first line containing "900" or "868". The saved header
                     ' always says "900", even for 868 devices. A value line containing either
                     ' number also starts parsing, and that line is read too.
-                    If StreamData(cnt).Contains("900") Or StreamData(cnt).Contains("868") Then bnl900 = True
-                    If StreamData(cnt).Contains("=") And bnl900 = True Then
+                    If StreamData(cnt).Contains("900") Or StreamData(cnt).Contains("868") Then bln900 = True
+                    If StreamData(cnt).Contains("=") And bln900 = True Then
                         StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
                         FileText = StreamData(cnt).Split({CType("=", Char)}, 2)(1).Trim
 

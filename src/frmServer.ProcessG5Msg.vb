@@ -61,10 +61,10 @@ Partial Public Class frmServer
                         ' count, so "timeStamp = 1234 x" gives 1234. CUInt throws
                         ' OverflowException for a negative value or anything above 4294967295.
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("timeStamp =", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char)).ElementAt(0).Trim)))
-                        Dim wwTimestamp As Date = G5timestamp.ToLocalTime
+                        Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
                         ' DateDiff runs from Now to the device time, so a positive result means
                         ' the device clock is ahead of the PC.
-                        str = str & Environment.NewLine & "   UTIL: DAQ SAMPLE LOCAL TIMESTAMP = " & wwTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, wwTimestamp).ToString
+                        str = str & Environment.NewLine & "   UTIL: DAQ SAMPLE LOCAL TIMESTAMP = " & dtLocalTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, dtLocalTimestamp).ToString
                     End If
 
                     If str.Contains("DAQ_DAT") Then
@@ -74,13 +74,13 @@ Partial Public Class frmServer
                             ' Word 12 is the sample time in hex, and words 17 and 20 are float bit
                             ' patterns. Any extra or missing space shifts these positions.
                             Dim G5Timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng("&H" & dataString(12))))
-                            Dim wwTimestamp As Date = G5Timestamp.ToLocalTime
+                            Dim dtLocalTimestamp As Date = G5Timestamp.ToLocalTime
                             ' Reinterprets a hex token as the raw bits of a 32-bit float. CLng
                             ' parses the hex, GetBytes gives eight little-endian bytes, and
                             ' ToSingle reads the low four. For example, "3F800000" yields 1.0.
                             Dim f1 As Single = BitConverter.ToSingle(BitConverter.GetBytes(CLng("&H" & dataString(17))), 0)
                             Dim f2 As Single = BitConverter.ToSingle(BitConverter.GetBytes(CLng("&H" & dataString(20))), 0)
-                            str = str & Environment.NewLine & "   UTIL: XMIT DATA LOCAL TIMESTAMP = " & wwTimestamp.ToString & ",  " & f1.ToString & ",  " & f2.ToString
+                            str = str & Environment.NewLine & "   UTIL: XMIT DATA LOCAL TIMESTAMP = " & dtLocalTimestamp.ToString & ",  " & f1.ToString & ",  " & f2.ToString
                             str = str & Environment.NewLine & "   UTIL: ( SYS UTC:  " & Format(Now.ToUniversalTime, "HH:mm:ss") & " )"
                         End If
                     End If
@@ -89,8 +89,8 @@ Partial Public Class frmServer
                     ' one above, and both can append a line for the same text.
                     If str.Contains("TimeStamp =") Then
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("TimeStamp =", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char)).ElementAt(0).Trim)))
-                        Dim wwTimestamp As Date = G5timestamp.ToLocalTime
-                        str = str & Environment.NewLine & "   UTIL: WAKE UP LOCAL TIMESTAMP = " & wwTimestamp.ToString
+                        Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
+                        str = str & Environment.NewLine & "   UTIL: WAKE UP LOCAL TIMESTAMP = " & dtLocalTimestamp.ToString
                     End If
 
                     If str.Contains("ACK_STD:") Then
@@ -98,8 +98,8 @@ Partial Public Class frmServer
                         ' above.
                         Dim valSTR As String() = str.Replace("ACK_STD:", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char))
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng("&H" & valSTR(5))))
-                        Dim wwTimestamp As Date = G5timestamp.ToLocalTime
-                        str = str & Environment.NewLine & "   UTIL: ACK TIMESTAMP = " & wwTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, wwTimestamp).ToString
+                        Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
+                        str = str & Environment.NewLine & "   UTIL: ACK TIMESTAMP = " & dtLocalTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, dtLocalTimestamp).ToString
                     End If
 
                     If str.Contains("Synced to AP time") Then
@@ -107,8 +107,8 @@ Partial Public Class frmServer
                         ' Word 6 of the whole text, counted from the start, must be the decimal
                         ' time, so this depends on the exact wording before it.
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(spacestr(6))))
-                        Dim wwTimestamp As Date = G5timestamp.ToLocalTime
-                        str = str & Environment.NewLine & "   UTIL: 900 SYNC TIMESTAMP = " & wwTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, wwTimestamp).ToString
+                        Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
+                        str = str & Environment.NewLine & "   UTIL: 900 SYNC TIMESTAMP = " & dtLocalTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, dtLocalTimestamp).ToString
                     End If
                 End If
 

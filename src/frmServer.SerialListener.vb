@@ -447,8 +447,8 @@ Partial Public Class frmServer
                                             ' toward field 10, which is read as a G5 time.
                                             Dim strArr() As String = strRcvStrArr(i).Split(CChar(" "))
                                             If strArr.Length > 10 Then
-                                                Dim dbl12 As Long = Val(strArr(10))
-                                                strRcvStrArr(i) = strRcvStrArr(i) & "    [" & G5TimetoDate(dbl12).ToLocalTime.ToString & " local  " & Now.Millisecond.ToString & " mSec] "
+                                                Dim lngG5Time As Long = Val(strArr(10))
+                                                strRcvStrArr(i) = strRcvStrArr(i) & "    [" & G5TimetoDate(lngG5Time).ToLocalTime.ToString & " local  " & Now.Millisecond.ToString & " mSec] "
                                             End If
 
                                         End If

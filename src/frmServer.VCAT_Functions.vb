@@ -478,7 +478,7 @@ Bad_Call:
     ''' Uploads either the chosen .lcd/.fnt file or every such file in its folder. Verbosity is
     ''' forced to none, with a 2 pause, before any transfer.
     ''' </summary>
-    Private Sub butTech_FW_UploadOne_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTech_FW_UploadImage.Click
+    Private Sub butTech_FW_UploadImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butTech_FW_UploadImage.Click
         On Error GoTo ReadError
 
         OpenFileDialog1.InitialDirectory = strInitialDirectory
@@ -548,9 +548,9 @@ Bad_Call:
                     ' index 18 and lands in ReadError.
                     ReDim SerialStream.Data(19 - 1)  ' 19 Data bytes:  [ FLENGTH(4B) ][ FCRC(2B) ][ FNAME(13B) ]
 
-                    Dim xx() As Byte
-                    xx = BitConverter.GetBytes(BinaryFileSize) : SerialStream.Data(0) = xx(0) : SerialStream.Data(1) = xx(1) : SerialStream.Data(2) = xx(2) : SerialStream.Data(3) = xx(3)
-                    xx = BitConverter.GetBytes(BinaryFileCRC) : SerialStream.Data(4) = xx(0) : SerialStream.Data(5) = xx(1)
+                    Dim bytTemp() As Byte
+                    bytTemp = BitConverter.GetBytes(BinaryFileSize) : SerialStream.Data(0) = bytTemp(0) : SerialStream.Data(1) = bytTemp(1) : SerialStream.Data(2) = bytTemp(2) : SerialStream.Data(3) = bytTemp(3)
+                    bytTemp = BitConverter.GetBytes(BinaryFileCRC) : SerialStream.Data(4) = bytTemp(0) : SerialStream.Data(5) = bytTemp(1)
                     For j As Integer = 6 To 18 : SerialStream.Data(j) = CByte(0) : Next
                     For j = 0 To BinaryFileName.Length - 1
                         ' Masking with &HFF keeps only the low byte of each character code.
