@@ -210,9 +210,6 @@ ErrorEscape:
 
         If InputObject Is Nothing Then Exit Function
 
-        strBuffer.GetType.ToString()
-        InputObject.GetType.ToString()
-
         If InputObject.GetType.ToString() = strBuffer.GetType.ToString() Then
             ' input is string, perform string conversion
             strBuffer = InputObject
@@ -299,9 +296,7 @@ ErrorEscape:
         '######################################
 
         Dim Now1 As Date = #1/1/2000#
-        Dim mynow As Date
-        mynow = DateAdd(DateInterval.Second, SysTime, Now1)
-        G5TimetoDate = mynow
+        G5TimetoDate = DateAdd(DateInterval.Second, SysTime, Now1)
 
     End Function
 
@@ -313,8 +308,7 @@ ErrorEscape:
         '######################################
 
         Dim Now1 As Date = #1/1/2000#
-        Dim mynow As UInt32 = DateDiff(DateInterval.Second, Now1, SysDate)
-        DateToG5Time = mynow
+        DateToG5Time = DateDiff(DateInterval.Second, Now1, SysDate)
 
     End Function
 
@@ -741,8 +735,6 @@ ErrorEscape:
         '###################################
 
         ConvertColorToLong = BitConverter.ToInt32(New Byte(3) {MyColor.A, MyColor.R, MyColor.G, MyColor.B}, 0)
-
-        ConvertColorFromLong(ConvertColorToLong)
 
 
     End Function

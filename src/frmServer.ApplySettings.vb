@@ -239,16 +239,13 @@ Partial Public Class frmServer
     USER_OK = False
     Me.Cursor = Cursors.WaitCursor
     For i = 0 To 1
-      Dim stopmeit As Double = DateAndTime.Timer
       SerialStream.Transmit()
       ' Allows a longer acknowledgement wait and a longer pause than the other commands. Two
       ' attempts at most.
       USER_OK = WaitForACK(8)
       If USER_OK Then
-        stopmeit = DateAndTime.Timer - stopmeit
         Exit For
       End If
-      stopmeit = DateAndTime.Timer - stopmeit
       Pauser(3.0)
     Next
     Me.Cursor = Cursors.Default

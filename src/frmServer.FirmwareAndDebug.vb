@@ -101,7 +101,6 @@ Partial Public Class frmServer
                 'Set Initial Directory
                 SetInitialDirectory(strFileName)
 
-                Dim intBytes(0) As String
                 Dim bytTemp() As Byte
                 Dim blnGoodFile As Boolean
                 blnGoodFile = FileImport(strFileName, False)
@@ -222,7 +221,6 @@ Partial Public Class frmServer
         butASCII_Mode.Enabled = True
         Exit Sub
 Catch_Err:
-        Dim M As String = Err.Description
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm. Error")
         butStartComm.Enabled = True
         butASCII_Mode.Enabled = True

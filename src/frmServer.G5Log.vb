@@ -116,7 +116,6 @@ Partial Public Class frmServer
                             ' 78 56 34 12 gives "12345678". It is read only when there are more
                             ' than 8 bytes.
                             If DataBytes.Length > 8 Then G5Log(nCount).strSN = Format(System.BitConverter.ToUInt32(DataBytes, 4), "X8")
-                            Dim strSN = G5Log(nCount).strSN
                             Dim n2 As Integer
                             ' Messages too short for an SN are neither validated nor typed; their
                             ' Command stays the hex of byte 2.
@@ -154,13 +153,8 @@ Partial Public Class frmServer
                                         If DataBytes(9) = 22 Then ' >>>>>>>>>>>>>>>>>>>>>    G5 Status Message    <<<<<<<<<<<<<<<<<<<<
                                             G5Log(nCount).Command &= "  RESP STAT"
                                             G5Log(nCount).strLastLinkPartner = ""
-                                            Dim nStartByte As Integer = 10
                                             Dim nStatType As Integer = 99
                                             Dim strThisSN = G5Log(nCount).strSN
-                                            If G5Log(nCount).strData.Contains(" 46 ") Then
-                                                nStartByte = nStartByte
-                                                G5Log(nCount).strSN = G5Log(nCount).strSN
-                                            End If
                                             If strThisSN.StartsWith("52") Or strThisSN.StartsWith("53") Then nStatType = 2
                                             If strThisSN.StartsWith("54") Or strThisSN.StartsWith("54") Then nStatType = 1
                                             If strThisSN.StartsWith("56") Or strThisSN.StartsWith("57") Then nStatType = 4
@@ -428,10 +422,6 @@ Partial Public Class frmServer
                             ' characters drops the final two bytes.
                             strTemp = strTemp.Substring(30)
                             strTemp = strTemp.Substring(0, strTemp.Length - 6)
-                            Dim strTempX = G5Log(i).strSN
-                            If strTempX = "52000048" Then
-                                strTempX = strTempX
-                            End If
                             Dim strAP_Line As String
                             Dim nAP_Count As Integer = 0
                             Dim intLinkBeacon As Integer
@@ -553,7 +543,6 @@ Partial Public Class frmServer
 
         Exit Sub
 errorhandler:
-        Dim strErr = Err.Description
         Resume Next
         Me.Cursor = Cursors.Default
 
@@ -586,7 +575,6 @@ errorhandler:
             blnIsValid = False
         End If
         If blnIsValid Then
-            Dim strTS = Format(System.BitConverter.ToUInt32(DataBytes, 4), "X8")
             Dim uin_DataLength As Integer = DataBytes(8)
             Dim MesgCRCbytes(1) As Byte
             ' Byte 8 is the payload length, and the 2-byte CRC is at 9+len and 10+len, so the
@@ -602,8 +590,6 @@ errorhandler:
                 ' The CRC bytes are read low byte first.
                 Dim MesgCRC As UInt16 = System.BitConverter.ToUInt16(MesgCRCbytes, 0)
                 Dim CalcCRC As UInt16 = CalcCRCforByteArray(0, uin_DataLength + 8, DataBytes)
-                Dim strCalcCRC = Format(MesgCRC, "X4")
-                Dim strMesgCRC = Format(CalcCRC, "X4")
 
                 If MesgCRC <> CalcCRC Then
                     b_ErrCode = 4

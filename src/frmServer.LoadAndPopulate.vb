@@ -10,8 +10,6 @@ Partial Public Class frmServer
             If SerialPort.IsOpen = True Then SerialPort.Close()
 
         Catch ex As Exception
-            Dim strError As String
-            strError = ex.Message
         End Try
 
     End Sub
@@ -60,14 +58,6 @@ Partial Public Class frmServer
         '----Initialize the VPx Configuration data structure and the SerialStream Object data structure
         Call VPx.Initialize()
         Call SerialStream.Initialize()
-
-        Dim dtLocalTime As Date
-
-        dtLocalTime = Now
-        dtLocalTime.ToString()
-        dtLocalTime = Now
-        dtLocalTime = dtLocalTime.ToUniversalTime
-        dtLocalTime.ToString()
 
         blnNeedConfig = False
         blnHideAdvanced = Not My.Application.CommandLineArgs.Contains("/advanced")     'Hide advanced commands and responses
@@ -143,7 +133,6 @@ Null:
         Dim filename As String
         Dim StreamData(0) As String
         Dim StrFieldName As String
-        Dim strFieldvalue As String
         Dim cnt As Integer
         Dim blnWiFi As Boolean = False
 
@@ -165,7 +154,6 @@ Null:
                 Call SetInitialDirectory(filename)
                 '---Process the file
                 FileText = ""
-                Dim TextLine As String = ""
                 StreamData = System.IO.File.ReadAllLines(filename)
                 StrFieldName = ""
 
@@ -274,7 +262,6 @@ Null:
         Dim filename As String
         Dim StreamData(0) As String
         Dim StrFieldName As String
-        Dim strFieldvalue As String
         Dim cnt As Integer
         Dim bln900 As Boolean = False
         OpenFileDialog1.InitialDirectory = strInitialDirectory
@@ -293,7 +280,6 @@ Null:
                 Call SetInitialDirectory(filename)
                 '---Process the file
                 FileText = ""
-                Dim TextLine As String = ""
                 StreamData = System.IO.File.ReadAllLines(filename)
                 StrFieldName = ""
 
@@ -479,8 +465,6 @@ Null:
             gbTechConfigWifi.Visible = False
             gbTechConfigRF.Top = 107
             gbTechConfigRF.Left = 107
-            Dim size1 As Integer = gbTechConfigRF.Top
-            Dim size2 As Integer = gbTechConfigRF.Left
 
             If VPx.Radio.Type = 2 Then
                 rb_900.Checked = True
@@ -582,11 +566,6 @@ Null:
             rb_None.Checked = True
 
         End If
-
-        '-----
-        Dim LCD As String
-        ' First two hex digits of the serial shown in the grid: "12345678" gives "12".
-        LCD = dgv_DEV_CFG(0, 1).Value.ToString().Substring(0, 2)
 
     End Sub
 

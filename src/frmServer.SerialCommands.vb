@@ -230,7 +230,6 @@ Partial Public Class frmServer
 
 
 Show_Error:
-        Dim str As String = Err.Description
         MsgBox("Communications error: VPx did not respond to Configuration Data Request!", MsgBoxStyle.Exclamation, "Communications Error")
         ' Bytes already received for an unanswered request are dropped, so the next command does
         ' not read them as its reply.
@@ -292,7 +291,6 @@ Show_Error:
         Exit Sub
 
 ErrorHandle:
-        Dim str As String = Err.Description
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm Error!")
         ' On any error the caption and timer are reset together, so the button shows the real
         ' listen state.
@@ -366,7 +364,6 @@ ErrorHandle:
         End If
 
 ErrorHandle:
-        Dim str As String = Err.Description
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm. Error")
         Exit Sub
     End Sub
@@ -403,7 +400,6 @@ ErrorHandle:
         UtilitiesGALSALIX.SerialStream.Transmit()
         Return True
 ErrorHandle:
-        Dim str As String = Err.Description
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm. Error")
         Exit Function
     End Function
@@ -493,9 +489,8 @@ ErrorHandle:
             VPx.RF.Hop_IDX = dgv_RADIO_CFG(0, 6).Value
             VPx.RF.Max_Hop_Count = dgv_RADIO_CFG(0, 7).Value
             VPx.RF.Transmit_Power = dgv_RADIO_CFG(0, 8).Value
-            Dim gg As String = "&H" & dgv_RADIO_CFG(0, 9).Value.ToString.Trim
             ' The preferred partner is also read as hex.
-            VPx.RF.Preferred_Partner = CLng(gg)
+            VPx.RF.Preferred_Partner = CLng("&H" & dgv_RADIO_CFG(0, 9).Value.ToString.Trim)
             VPx.RF.FCC_TestMode = dgv_RADIO_CFG(0, 10).Value
             VPx.RF.FCC_TestChannel = dgv_RADIO_CFG(0, 11).Value
             Exit Sub

@@ -361,11 +361,7 @@ Partial Public Class frmServer
                                         ' plus the 12 bytes of overhead.
                                         bytPayloadLen = RCV_Buffer(9) + 12 ' 0x11 (3) + 0-9
                                         If intParseResp = CUSTOM_ERR_CODE.SUCCESS Then
-                                            Dim bytSN0, bytSN1 As Byte
                                             Dim strSN As String
-                                            bytSN0 = RCV_Buffer(3)
-                                            bytSN1 = RCV_Buffer(4)
-                                            strSN = ""
                                             'handle the possible various lengths here
                                             strSN = Format(BitConverter.ToUInt32(RCV_Buffer, 5), "X8")
                                             intIndex = 8
@@ -433,7 +429,6 @@ Partial Public Class frmServer
                                     strPartialString = strRcv
                                 End If
                             Else
-                                Dim Ln As Integer = strPartialString.Length
                                 ' Replies are split on CR, blank lines are dropped, and each line
                                 ' is prefixed with "ASC:".
                                 Dim strRcvStrArr() As String = strPartialString.Split(CChar(Chr(13)))
@@ -728,7 +723,6 @@ L0:
 
         Exit Sub
 Err_Start:
-        Dim strErr As String = Err.Description
         ' Any failure while opening or writing is reported in a message box, and the port is left
         ' as it was.
         MsgBox(Err.Description, MsgBoxStyle.Critical, "Comm. Error")

@@ -12,11 +12,7 @@ Partial Public Class frmServer
     Private Function G5Log_ParseDataLine(ByVal bytData() As Byte, ByVal LogIDX As Integer) As Boolean
         Dim bResult As Boolean = False
         With G5Log(LogIDX)
-            .strData = .strData
-
             On Error GoTo BadFormat
-
-            Dim Length As Integer = bytData.Count
 
             '[ TH1 ][ CFGID(2B) ][ NUM_ADC ][ ADC_1 ][ ADC_2 ]
             Dim DataPTR As Integer = 9
@@ -174,7 +170,6 @@ BadLog:
 ' Resume Next skips only the failing statement and carries on, so a malformed record stays partly
 ' filled instead of stopping the parse. The handler stays active for later errors.
 BadFormat:
-        Dim junk As String = Err.Description
         Resume Next
     End Function
 
