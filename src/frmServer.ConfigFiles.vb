@@ -215,7 +215,7 @@ Partial Public Class frmServer
                             strKey = strKey.Replace("[", "")
                             strKey = strKey.Replace("]", "")
                             strKey = strKey.Trim()
-                            strValue = arrayLines(lines).Split({CType("=", Char)}, 2).ElementAt(1).Trim()
+                            strValue = arrayLines(lines).Split({"="c}, 2).ElementAt(1).Trim()
 
                             Select Case strSection
                                 '-------------------- DEVICE configuration file items

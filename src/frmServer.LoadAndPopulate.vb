@@ -165,8 +165,8 @@ Null:
                     If StreamData(cnt).Contains("=") And blnWiFi = True Then
                         ' The text after the first '=' is the value. Names not listed below are
                         ' ignored.
-                        StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
-                        FileText = StreamData(cnt).Split({CType("=", Char)}, 2)(1).Trim
+                        StrFieldName = StreamData(cnt).Split("="c)(0).Trim
+                        FileText = StreamData(cnt).Split({"="c}, 2)(1).Trim
 
 
                         Select Case StrFieldName
@@ -290,8 +290,8 @@ Null:
                     ' number also starts parsing, and that line is read too.
                     If StreamData(cnt).Contains("900") Or StreamData(cnt).Contains("868") Then bln900 = True
                     If StreamData(cnt).Contains("=") And bln900 = True Then
-                        StrFieldName = StreamData(cnt).Split(CType("=", Char))(0).Trim
-                        FileText = StreamData(cnt).Split({CType("=", Char)}, 2)(1).Trim
+                        StrFieldName = StreamData(cnt).Split("="c)(0).Trim
+                        FileText = StreamData(cnt).Split({"="c}, 2)(1).Trim
 
 
                         Select Case StrFieldName

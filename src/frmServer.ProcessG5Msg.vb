@@ -60,7 +60,7 @@ Partial Public Class frmServer
                         ' Takes the first space-separated word after "timeStamp =" as a decimal
                         ' count, so "timeStamp = 1234 x" gives 1234. CUInt throws
                         ' OverflowException for a negative value or anything above 4294967295.
-                        Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("timeStamp =", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char)).ElementAt(0).Trim)))
+                        Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("timeStamp =", "|").Split("|"c).ElementAt(1).Trim.Split(" "c).ElementAt(0).Trim)))
                         Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
                         ' DateDiff runs from Now to the device time, so a positive result means
                         ' the device clock is ahead of the PC.
@@ -68,7 +68,7 @@ Partial Public Class frmServer
                     End If
 
                     If str.Contains("DAQ_DAT") Then
-                        Dim dataString As String() = str.Split(CType(" ", Char))
+                        Dim dataString As String() = str.Split(" "c)
                         If dataString.Count > 20 Then
                             ' DAQ_DAT text is split on single spaces and needs at least 21 words.
                             ' Word 12 is the sample time in hex, and words 17 and 20 are float bit
@@ -88,7 +88,7 @@ Partial Public Class frmServer
                     ' Contains is case-sensitive, so this check is separate from the "timeStamp ="
                     ' one above, and both can append a line for the same text.
                     If str.Contains("TimeStamp =") Then
-                        Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("TimeStamp =", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char)).ElementAt(0).Trim)))
+                        Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(str.Replace("TimeStamp =", "|").Split("|"c).ElementAt(1).Trim.Split(" "c).ElementAt(0).Trim)))
                         Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
                         str = str & Environment.NewLine & "   UTIL: WAKE UP LOCAL TIMESTAMP = " & dtLocalTimestamp.ToString
                     End If
@@ -96,14 +96,14 @@ Partial Public Class frmServer
                     If str.Contains("ACK_STD:") Then
                         ' Word 5 after "ACK_STD:" is read as hex, unlike the decimal timestamps
                         ' above.
-                        Dim valSTR As String() = str.Replace("ACK_STD:", "|").Split(CType("|", Char)).ElementAt(1).Trim.Split(CType(" ", Char))
+                        Dim valSTR As String() = str.Replace("ACK_STD:", "|").Split("|"c).ElementAt(1).Trim.Split(" "c)
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng("&H" & valSTR(5))))
                         Dim dtLocalTimestamp As Date = G5timestamp.ToLocalTime
                         str = str & Environment.NewLine & "   UTIL: ACK TIMESTAMP = " & dtLocalTimestamp.ToString & "    PC Time Diff = " & DateDiff(DateInterval.Second, Now, dtLocalTimestamp).ToString
                     End If
 
                     If str.Contains("Synced to AP time") Then
-                        Dim spacestr As String() = str.Split(CType(" ", Char))
+                        Dim spacestr As String() = str.Split(" "c)
                         ' Word 6 of the whole text, counted from the start, must be the decimal
                         ' time, so this depends on the exact wording before it.
                         Dim G5timestamp As Date = MesaConversion.G5TimetoDate(CUInt(CLng(spacestr(6))))

@@ -509,7 +509,7 @@ ErrorHandle:
             VPx.WiFi.PassPhrase = dgv_RADIO_CFG(0, 6).Value
 
             Dim saBytes() As String
-            saBytes = dgv_RADIO_CFG(0, 7).Value.ToString.Trim.Split(CType(".", Char))
+            saBytes = dgv_RADIO_CFG(0, 7).Value.ToString.Trim.Split("."c)
             If saBytes.Count = 4 Then
                 VPx.WiFi.Host_IP_Addr(0) = Val(saBytes(3))
                 VPx.WiFi.Host_IP_Addr(1) = Val(saBytes(2))
@@ -525,7 +525,7 @@ ErrorHandle:
             VPx.WiFi.Host_Port = dgv_RADIO_CFG(0, 8).Value
 
             ' Same reversed layout and all-zero fallback as the host address.
-            saBytes = dgv_RADIO_CFG(0, 9).Value.ToString.Trim.Split(CType(".", Char))
+            saBytes = dgv_RADIO_CFG(0, 9).Value.ToString.Trim.Split("."c)
             If saBytes.Count = 4 Then
                 VPx.WiFi.Subnet_Mask(0) = Val(saBytes(3))
                 VPx.WiFi.Subnet_Mask(1) = Val(saBytes(2))
@@ -538,7 +538,7 @@ ErrorHandle:
                 VPx.WiFi.Subnet_Mask(3) = &H0
             End If
 
-            saBytes = dgv_RADIO_CFG(0, 10).Value.ToString.Trim.Split(CType(".", Char))
+            saBytes = dgv_RADIO_CFG(0, 10).Value.ToString.Trim.Split("."c)
             If saBytes.Count = 4 Then
                 VPx.WiFi.Gateway_IP(0) = Val(saBytes(3))
                 VPx.WiFi.Gateway_IP(1) = Val(saBytes(2))
@@ -551,7 +551,7 @@ ErrorHandle:
                 VPx.WiFi.Gateway_IP(3) = &H0
             End If
 
-            saBytes = dgv_RADIO_CFG(0, 11).Value.ToString.Trim.Split(CType(".", Char))
+            saBytes = dgv_RADIO_CFG(0, 11).Value.ToString.Trim.Split("."c)
             If saBytes.Count = 4 Then
                 VPx.WiFi.Local_IP(0) = Val(saBytes(3))
                 VPx.WiFi.Local_IP(1) = Val(saBytes(2))
@@ -615,14 +615,14 @@ ErrorHandle:
         ' Indices are stored as codes. Data_Type and Display_Digits take the index directly, and
         ' Meas_Type takes index + 1, so the first measure item is 1. The input and measure combos
         ' get no fallback like the decimals, so -1 passes through.
-        VPx.HW_CH(0).Data_Type = CInt(cmbInputType_1.SelectedIndex)
-        VPx.HW_CH(0).Meas_Type = CInt(cmbMeasureType_1.SelectedIndex + 1)
-        VPx.HW_CH(0).Display_Digits = CInt(cmbDecimals_1.SelectedIndex)
+        VPx.HW_CH(0).Data_Type = cmbInputType_1.SelectedIndex
+        VPx.HW_CH(0).Meas_Type = cmbMeasureType_1.SelectedIndex + 1
+        VPx.HW_CH(0).Display_Digits = cmbDecimals_1.SelectedIndex
         ' The source current text must parse as a number; CSingle throws on empty text.
         VPx.HW_CH(0).RTD_Source_Amps = CSingle(txtSourceAmps_1.Text)
-        VPx.HW_CH(1).Data_Type = CInt(cmbInputType_2.SelectedIndex)
-        VPx.HW_CH(1).Meas_Type = CInt(cmbMeasureType_2.SelectedIndex + 1)
-        VPx.HW_CH(1).Display_Digits = CInt(cmbDecimals_2.SelectedIndex)
+        VPx.HW_CH(1).Data_Type = cmbInputType_2.SelectedIndex
+        VPx.HW_CH(1).Meas_Type = cmbMeasureType_2.SelectedIndex + 1
+        VPx.HW_CH(1).Display_Digits = cmbDecimals_2.SelectedIndex
         VPx.HW_CH(1).RTD_Source_Amps = CSingle(txtSourceAmps_2.Text)
 
         ' Six coefficients per channel, taken from rows 0 to 5 of each channel grid.

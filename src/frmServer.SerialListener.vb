@@ -431,7 +431,7 @@ Partial Public Class frmServer
                             Else
                                 ' Replies are split on CR, blank lines are dropped, and each line
                                 ' is prefixed with "ASC:".
-                                Dim strRcvStrArr() As String = strPartialString.Split(CChar(Chr(13)))
+                                Dim strRcvStrArr() As String = strPartialString.Split(Chr(13))
                                 strPartialString = ""
                                 For i = 0 To strRcvStrArr.Count - 1
                                     'toss blank lines
@@ -440,7 +440,7 @@ Partial Public Class frmServer
                                             ' Splitting on single spaces makes repeated spaces
                                             ' produce empty fields. Those empty fields count
                                             ' toward field 10, which is read as a G5 time.
-                                            Dim strArr() As String = strRcvStrArr(i).Split(CChar(" "))
+                                            Dim strArr() As String = strRcvStrArr(i).Split(" "c)
                                             If strArr.Length > 10 Then
                                                 Dim lngG5Time As Long = Val(strArr(10))
                                                 strRcvStrArr(i) = strRcvStrArr(i) & "    [" & G5TimetoDate(lngG5Time).ToLocalTime.ToString & " local  " & Now.Millisecond.ToString & " mSec] "

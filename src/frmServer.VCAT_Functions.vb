@@ -546,7 +546,7 @@ Bad_Call:
                     Dim bytTemp() As Byte
                     bytTemp = BitConverter.GetBytes(BinaryFileSize) : SerialStream.Data(0) = bytTemp(0) : SerialStream.Data(1) = bytTemp(1) : SerialStream.Data(2) = bytTemp(2) : SerialStream.Data(3) = bytTemp(3)
                     bytTemp = BitConverter.GetBytes(BinaryFileCRC) : SerialStream.Data(4) = bytTemp(0) : SerialStream.Data(5) = bytTemp(1)
-                    For j As Integer = 6 To 18 : SerialStream.Data(j) = CByte(0) : Next
+                    For j As Integer = 6 To 18 : SerialStream.Data(j) = 0 : Next
                     For j = 0 To BinaryFileName.Length - 1
                         ' Masking with &HFF keeps only the low byte of each character code.
                         SerialStream.Data(6 + j) = CByte(Asc(BinaryFileName.Substring(j, 1)) And &HFF)
