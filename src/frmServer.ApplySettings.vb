@@ -177,14 +177,12 @@ Partial Public Class frmServer
 
     ' check to create SSID and Keys for ASCII hash
     Dim VPxMode As Boolean = True
-    If VPx.Radio.Type = &H3 Then
+    If VPx.Radio.Type = VPx.eRadioType.WiFi Then
 
       If VPx.WiFi.SSID.Trim <> "" Then
       Else
-        ' Question Or AbortRetryIgnore Or OkCancel is 32 Or 2 Or 1 = 35, which shows Yes/No/Cancel
-        ' buttons. That is why the result is compared with Yes. No or Cancel returns True without
-        ' sending anything.
-        If MsgBox("Warning:  SSID is blank.  Wifi will not function!   Are yu sure you wish to load this?", MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel, "Warning: Invalid SSID") = MsgBoxResult.Yes Then
+        ' Only Yes continues. No or Cancel returns True without sending anything.
+        If MsgBox("Warning:  SSID is blank.  Wifi will not function!   Are yu sure you wish to load this?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Warning: Invalid SSID") = MsgBoxResult.Yes Then
         Else
           USER_OK = True
           Return USER_OK
@@ -196,7 +194,7 @@ Partial Public Class frmServer
       If VPx.RF.NetID = &HFF Then
         ' Only 0xFF triggers this warning. Yes continues, and No or Cancel returns True without
         ' sending.
-        If MsgBox("Warning:  Net ID = 0xFF (255) will disable the radio!   Are you sure you wish to load this?", MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel, "Warning: Invalid Net ID") = MsgBoxResult.Yes Then
+        If MsgBox("Warning:  Net ID = 0xFF (255) will disable the radio!   Are you sure you wish to load this?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Warning: Invalid Net ID") = MsgBoxResult.Yes Then
         Else
           USER_OK = True
           Return USER_OK
@@ -204,13 +202,13 @@ Partial Public Class frmServer
       End If
     End If
 
-    If chkUseWifiHash.Checked And VPx.Radio.Type = 3 Then    ' if wifi is being used, then use HASH is TRUE        
+    If chkUseWifiHash.Checked And VPx.Radio.Type = VPx.eRadioType.WiFi Then    ' if wifi is being used, then use HASH is TRUE        
       ' A 64-character passphrase is taken as an already derived key and sent unchanged. This
       ' keeps a key written back to the grid from being hashed a second time.
       If VPx.WiFi.PassPhrase.Length <> 64 Then
         VPx.WiFi.PassPhrase = CalcHash()
         ' The key is written into row 6, the same cell CalcHash reads as its password input.
-        dgv_RADIO_CFG.Item(0, 6).Value = VPx.WiFi.PassPhrase
+        dgv_RADIO_CFG.Item(0, eRadioCfgRow.PASSPHRASE).Value = VPx.WiFi.PassPhrase
       End If
     End If
 
@@ -225,7 +223,7 @@ Partial Public Class frmServer
     'wait a little bit.
     Pauser(0.5)
 
-    If VPx.Radio.Type = 3 Then                               ' If this local gunit was set to wifi then send USR cmd
+    If VPx.Radio.Type = VPx.eRadioType.WiFi Then                               ' If this local gunit was set to wifi then send USR cmd
       SerialStream.Data = VPx.WiFi.Serialize                            ' for WiFi
       SerialStream.Command = &H27
     Else                                                                 ' If this local gunit was set to 900 then send USR cmd 
@@ -260,8 +258,8 @@ Partial Public Class frmServer
 
 
   Private Function CalcHash() As String
-    Dim SSID As String = dgv_RADIO_CFG.Item(0, 5).Value          ' read ssid
-    Dim PassKey As String = dgv_RADIO_CFG.Item(0, 6).Value             ' read password
+    Dim SSID As String = dgv_RADIO_CFG.Item(0, eRadioCfgRow.SSID).Value          ' read ssid
+    Dim PassKey As String = dgv_RADIO_CFG.Item(0, eRadioCfgRow.PASSPHRASE).Value             ' read password
     'if wifi is being used, then use HASH is TRUE
     '
     ' run HASH expression here
@@ -358,7 +356,7 @@ Partial Public Class frmServer
     GridToUSER()
 
     If (VPx.User.Standard_Xmit_Interval > 3600) Or (VPx.User.Alarm_Xmit_Interval > 3600) Then    'upper xmit time limits allowed to be applied to a device (via GUI)
-      If MsgBox("Warning, Standard and/or Alarm Transmit Intervals are greater than 1 hour!  Are you sure you wish to do this?", MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel, "Warning: Excessively Long Interval") = MsgBoxResult.Yes Then
+      If MsgBox("Warning, Standard and/or Alarm Transmit Intervals are greater than 1 hour!  Are you sure you wish to do this?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Warning: Excessively Long Interval") = MsgBoxResult.Yes Then
       Else
         ' Exit Function returns False, and nothing is sent.
         Exit Function
@@ -367,7 +365,7 @@ Partial Public Class frmServer
     End If
 
     If (VPx.User.Standard_Xmit_Interval < 10) Or (VPx.User.Alarm_Xmit_Interval < 10) Then        ' lowest limits allowed to be applied to a device (via GUI)
-      If MsgBox("Warning, Standard and/or Alarm Transmit Intervals are less than 10 seconds!  Are you sure you wish to do this?", MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel, "Warning: Excessively Short Interval") = MsgBoxResult.Yes Then
+      If MsgBox("Warning, Standard and/or Alarm Transmit Intervals are less than 10 seconds!  Are you sure you wish to do this?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel, "Warning: Excessively Short Interval") = MsgBoxResult.Yes Then
       Else
         Exit Function
       End If
@@ -468,7 +466,7 @@ Partial Public Class frmServer
     For i = 0 To 3
       SerialStream.Data(i) = b(i)
     Next
-    SerialStream.Command = &H2
+    SerialStream.Command = SerialStream.Commands.SET_SYSTICK_CMD
     SerialStream.DataLength = SerialStream.Data.Count
     SerialStream.Serialize()
 

@@ -449,7 +449,7 @@ EXIT_SUB:
             Else
                 ' With the checkbox clear, a single command 0 with no payload is sent and the
                 ' timer is kept off.
-                SerialStream.Command = 0
+                SerialStream.Command = SerialStream.Commands.GET_STATUS_CMD
                 SerialStream.DataLength = 0
                 SerialStream.Serialize()
                 SerialStream.Transmit()
@@ -486,7 +486,7 @@ EXIT_SUB:
 
             '-- Check for ACK (SerialStream.Command = 255)
             '--
-            If SerialStream.Command = 255 Then
+            If SerialStream.Command = SerialStream.Commands.None Then
                 bAckFlag = True
                 Exit Do
             End If
@@ -503,7 +503,7 @@ EXIT_SUB:
         strString = ""
 
         '-- Validate the command code and the data length
-        If (SerialStream.Command = 0 Or SerialStream.Command = 1) And SerialStream.Data.Count > 20 And SerialStream.Data.Count < 50 Then
+        If (SerialStream.Command = SerialStream.Commands.GET_STATUS_CMD Or SerialStream.Command = SerialStream.Commands.GET_STATUS_CMD_APP) And SerialStream.Data.Count > 20 And SerialStream.Data.Count < 50 Then
             '--
             SensorData.TimeStamp = BitConverter.ToUInt32(SerialStream.Data, 0)
             SensorData.CFG_CRC = BitConverter.ToUInt16(SerialStream.Data, 4)

@@ -35,7 +35,7 @@ Partial Public Class frmServer
             SerialStream.Data(7) = 0      'BLANK
         End If
 
-        SerialStream.Command = 70
+        SerialStream.Command = SerialStream.Commands.DEBUG_VERBOSE_LVL
         ' The payload is 11 bytes, modules 0 to 10.
         SerialStream.DataLength = SerialStream.Data.Count
         SerialStream.Serialize()
@@ -125,7 +125,7 @@ Partial Public Class frmServer
                     bytTemp = BitConverter.GetBytes(BinaryFileCRC)
                     SerialStream.Data(4) = bytTemp(0)
                     SerialStream.Data(5) = bytTemp(1)
-                    SerialStream.Command = 48
+                    SerialStream.Command = SerialStream.Commands.FILE_REQUEST
                     SerialStream.DataLength = SerialStream.Data.Count
                     SerialStream.Serialize()
                     Dim blnGoodACK As Boolean = False
@@ -148,7 +148,7 @@ Partial Public Class frmServer
                         lblUploadProgress.Refresh()
                         ' Command 16 carries no data and reads the firmware revision after the
                         ' reset.
-                        SerialStream.Command = 16
+                        SerialStream.Command = SerialStream.Commands.DEV_CMD
                         SerialStream.DataLength = 0
                         SerialStream.Serialize()
                         Dim blnGoodAck2 As Boolean
@@ -228,7 +228,7 @@ Catch_Err:
 
     Private Sub butForceXmit_Click(sender As Object, e As EventArgs) Handles butForceXmit.Click
         Pauser(0.1)
-        SerialStream.Command = 1
+        SerialStream.Command = SerialStream.Commands.GET_STATUS_CMD_APP
         SerialStream.DataLength = 0
         SerialStream.Serialize()
         SerialStream.Transmit()

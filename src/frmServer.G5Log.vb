@@ -121,7 +121,7 @@ Partial Public Class frmServer
                             ' Command stays the hex of byte 2.
                             If G5Log(nCount).strSN <> "" Then
                                 n2 = ValidateG5Log(DataBytes)
-                                If n2 = 0 Then
+                                If n2 = CUSTOM_ERR_CODE.SUCCESS Then
                                     G5Log(nCount).SeqNum = Format(DataBytes(3), "X2")
                                     G5Log(nCount).strSN = Format(System.BitConverter.ToUInt32(DataBytes, 4), "X8")
                                     ' Byte 2 is the message type: 16 = &H10, 32 = &H20, 64 = &H40,
@@ -567,11 +567,11 @@ errorhandler:
         Dim blnIsValid As Boolean = True
         Dim b_ErrCode As Integer = 0
         If (DataBytes(0) <> &H47) Or (DataBytes(1) <> &H35) Then
-            b_ErrCode = 6
+            b_ErrCode = CUSTOM_ERR_CODE.BAD_HEADER
             blnIsValid = False
         End If
         If DataBytes.Length < 10 Then
-            b_ErrCode = 6
+            b_ErrCode = CUSTOM_ERR_CODE.BAD_HEADER
             blnIsValid = False
         End If
         If blnIsValid Then
@@ -581,7 +581,7 @@ errorhandler:
             ' message needs at least 11+len bytes, e.g. len 4 needs 15 bytes with the CRC at 13
             ' and 14.
             If 10 + uin_DataLength > DataBytes.Length - 1 Then
-                b_ErrCode = 4
+                b_ErrCode = CUSTOM_ERR_CODE.BAD_CRC
                 blnIsValid = False
             Else
                 MesgCRCbytes(0) = DataBytes(9 + uin_DataLength)
@@ -592,7 +592,7 @@ errorhandler:
                 Dim CalcCRC As UInt16 = CalcCRCforByteArray(0, uin_DataLength + 8, DataBytes)
 
                 If MesgCRC <> CalcCRC Then
-                    b_ErrCode = 4
+                    b_ErrCode = CUSTOM_ERR_CODE.BAD_CRC
                     blnIsValid = False
                 End If
             End If

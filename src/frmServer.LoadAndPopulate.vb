@@ -390,10 +390,10 @@ Null:
 
 
         ' Radio type codes used throughout: 0 none, 1 868 MHz, 2 900 MHz, 3 WiFi.
-        If VPx.Radio.Type = 2 Then rb_900.Checked = True
-        If VPx.Radio.Type = 1 Then rb_868.Checked = True
-        If VPx.Radio.Type = 3 Then rb_WiFi.Checked = True
-        If VPx.Radio.Type = 0 Then rb_None.Checked = True
+        If VPx.Radio.Type = VPx.eRadioType.e900 Then rb_900.Checked = True
+        If VPx.Radio.Type = VPx.eRadioType.e868 Then rb_868.Checked = True
+        If VPx.Radio.Type = VPx.eRadioType.WiFi Then rb_WiFi.Checked = True
+        If VPx.Radio.Type = VPx.eRadioType.None Then rb_None.Checked = True
 
 
         ' The grids are rebuilt before filling, so no cell keeps a value from a previous device.
@@ -447,7 +447,7 @@ Null:
         txtTech_FW.Text = VPx.Dev.FW_Rev   '----- Config Tab
 
 
-        If VPx.Radio.Type = 2 Or VPx.Radio.Type = 1 Then
+        If VPx.Radio.Type = VPx.eRadioType.e900 Or VPx.Radio.Type = VPx.eRadioType.e868 Then
             dgv_RADIO_CFG(0, 0).Value = VPx.Radio.Max_Num_Forward_Attempts
             dgv_RADIO_CFG(0, 1).Value = VPx.Radio.DC_Radio_Timeout
             dgv_RADIO_CFG(0, 2).Value = VPx.Radio.BAT_Radio_Timeout
@@ -466,7 +466,7 @@ Null:
             gbTechConfigRF.Top = 107
             gbTechConfigRF.Left = 107
 
-            If VPx.Radio.Type = 2 Then
+            If VPx.Radio.Type = VPx.eRadioType.e900 Then
                 rb_900.Checked = True
                 txtTech_RF_Type.Text = "900 MHz"
                 butApplyWiFiOr900.Text = "Apply 900 Mhz Config."
@@ -488,7 +488,7 @@ Null:
             ' Clearing the SSID lets the next WiFi read refill the WiFi fields from the device.
             txtTech_Wifi_SSID.Text = ""
 
-        ElseIf VPx.Radio.Type = 3 Then
+        ElseIf VPx.Radio.Type = VPx.eRadioType.WiFi Then
             butApplyWiFiOr900.Text = "Apply WiFi Config."
             butTech_ApplyRadio.Text = butApplyWiFiOr900.Text
             rb_WiFi.Checked = True
@@ -544,11 +544,11 @@ Null:
                 ' DHCP modes 0, 1 and 3 map to a button. Any other value leaves all three
                 ' unchecked.
                 Select Case VPx.WiFi.DHCP_Mode
-                    Case 0
+                    Case eIpAddressMode.DHCP_STATIC
                         rbDCHP_Static.Checked = True
-                    Case 1
+                    Case eIpAddressMode.DHCP_LIVE
                         rbDCHP_Enabled.Checked = True
-                    Case 3
+                    Case eIpAddressMode.DHCP_Cache
                         rbDCHP_Cached.Checked = True
                     Case Else
                         rbDCHP_Static.Checked = False

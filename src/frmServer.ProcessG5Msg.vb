@@ -31,7 +31,7 @@ Partial Public Class frmServer
         Dim Bad_Msg As Integer = SerialStream.ValidateMsg(SerialStream.RCV_PacketBytes)
         ' Any nonzero result is an error code, and CByte needs it to be 0-255. Past this block
         ' SEND is always True.
-        If Bad_Msg = 0 Then
+        If Bad_Msg = CUSTOM_ERR_CODE.SUCCESS Then
             SEND = True
         Else
             txtSerialDataAppendText("Bad G5;  Code: " & Bad_Msg.ToString & ":  " & ErrCodeDescription(CByte(Bad_Msg)))
@@ -192,7 +192,7 @@ Partial Public Class frmServer
                     ' Radio.Type comes from the last RADIO_CMD parse. Type 3 shows
                     ' Current_Link_Partner as a MAC address, and any other type shows its first
                     ' four bytes as a hex address.
-                    If VPx.Radio.Type <> 3 Then
+                    If VPx.Radio.Type <> VPx.eRadioType.WiFi Then
                         Dim longAddr As UInt32 = BitConverter.ToUInt32(VPx.Status.Current_Link_Partner, 0)
                         str1 = str1 & "RADIO Current Link Partner:  " & Format(longAddr, "X8") & Chr(13) & Chr(10)
                         str1 = str1 & "RADIO Hops to AP:  " & VPx.Status.Num_of_Hops_To_AP.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10)

@@ -73,7 +73,7 @@ Partial Public Class frmServer
         Dim cnt As Integer
         Dim p As Boolean
         'READ DEV_CFG to GUI.....................................
-        UtilitiesGALSALIX.SerialStream.Command = 16
+        UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.DEV_CMD
         UtilitiesGALSALIX.SerialStream.DataLength = 0
         '-Serialize Method of SerialStream object takes elements of object and converts them to byte array.....
         UtilitiesGALSALIX.SerialStream.Serialize()   ' Note:  Serialize method automatically calculates CheckSum
@@ -94,7 +94,7 @@ Partial Public Class frmServer
             'VPx is alive and replied....
             Pauser(0.11)
             '---------------------
-            UtilitiesGALSALIX.SerialStream.Command = 17
+            UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.RADIO_CMD
             UtilitiesGALSALIX.SerialStream.DataLength = 0
             UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
             For cnt = 0 To 1
@@ -108,7 +108,7 @@ Partial Public Class frmServer
                 '------------------
                 Pauser(0.11)
                 '---------------------
-                UtilitiesGALSALIX.SerialStream.Command = 18
+                UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.HW_CH_CMD1
                 UtilitiesGALSALIX.SerialStream.DataLength = 0
                 UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                 For cnt = 0 To 1
@@ -123,7 +123,7 @@ Partial Public Class frmServer
                     '------------------
                     Pauser(0.11)
                     '---------------------
-                    UtilitiesGALSALIX.SerialStream.Command = 19
+                    UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.HW_CH_CMD2
                     UtilitiesGALSALIX.SerialStream.DataLength = 0
                     UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                     For cnt = 0 To 1
@@ -137,7 +137,7 @@ Partial Public Class frmServer
                         '------------------
                         Pauser(0.11)
                         '---------------------
-                        UtilitiesGALSALIX.SerialStream.Command = 20
+                        UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.SWITCH_CMD
                         UtilitiesGALSALIX.SerialStream.DataLength = 0
                         UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                         For cnt = 0 To 1
@@ -151,7 +151,7 @@ Partial Public Class frmServer
                             '------------------
                             Pauser(0.11)
                             '---------------------
-                            UtilitiesGALSALIX.SerialStream.Command = 21
+                            UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.POWER_CMD
                             UtilitiesGALSALIX.SerialStream.DataLength = 0
                             UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                             For cnt = 0 To 1
@@ -170,7 +170,7 @@ Partial Public Class frmServer
                                     '---------------------
                                     '********* RADIO SETTING READ *********
                                     '---------------------
-                                    UtilitiesGALSALIX.SerialStream.Command = 26
+                                    UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.RF_CMD
                                     UtilitiesGALSALIX.SerialStream.DataLength = 0
                                     UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                                     For cnt = 0 To 1
@@ -191,7 +191,7 @@ Partial Public Class frmServer
                                     '---------------------
                                     '********* WIFI RADIO SETTING READ *********
                                     '---------------------
-                                    UtilitiesGALSALIX.SerialStream.Command = 25
+                                    UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.WIFI_CMD
                                     UtilitiesGALSALIX.SerialStream.DataLength = 0
                                     UtilitiesGALSALIX.SerialStream.Serialize()  ' Note:  Serialize method automatically calculates CheckSum
                                     For cnt = 0 To 1
@@ -342,7 +342,7 @@ ErrorHandle:
         If Not SerialPort.IsOpen Then Exit Sub
 
         'Forcibly Sleep the device.....................................
-        UtilitiesGALSALIX.SerialStream.Command = 68
+        UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.VPx_FORCE_SLEEP
         UtilitiesGALSALIX.SerialStream.DataLength = 0
         '-Serialize Method of SerialStream object takes elements of object and converts them to byte array.....
         UtilitiesGALSALIX.SerialStream.Serialize()   ' Note:  Serialize method automatically calculates CheckSum
@@ -419,7 +419,7 @@ ErrorHandle:
         ' interval, as Timer.Interval takes no 0.
         If Val(txtGetDataInterval.Text) > 0 Then tmrGetData.Interval = Val(txtGetDataInterval.Text) * 1000
         ' Command 0 is sent with no ACK wait and no retry, and no reply is read here.
-        UtilitiesGALSALIX.SerialStream.Command = 0
+        UtilitiesGALSALIX.SerialStream.Command = SerialStream.Commands.GET_STATUS_CMD
         UtilitiesGALSALIX.SerialStream.DataLength = 0
 
 

@@ -417,14 +417,14 @@ Partial Public Class frmServer
                                 ' Command 69 keeps the text as built. Commands 0 and 1 are decoded
                                 ' by ParseGetData and then reset Command to 255. Any other command
                                 ' shows the hex dump.
-                                If bytOLDCommand = 69 Then
+                                If bytOLDCommand = SerialStream.Commands.DAQ_REC_CMD Then
                                     strPartialString = strPartialString
-                                ElseIf bytOLDCommand = 0 Or bytOLDCommand = 1 Then
+                                ElseIf bytOLDCommand = SerialStream.Commands.GET_STATUS_CMD Or bytOLDCommand = SerialStream.Commands.GET_STATUS_CMD_APP Then
                                     strPartialString = ParseGetData()
                                     If strPartialString <> "" Then
                                         strPartialString = "SENSOR DATA (" & Format(bytOLDCommand, "X2") & "):   " & strPartialString
                                     End If
-                                    SerialStream.Command = 255
+                                    SerialStream.Command = SerialStream.Commands.None
                                 Else
                                     strPartialString = strRcv
                                 End If
