@@ -175,18 +175,18 @@ Partial Public Class frmServer
                 LinkStateName(6) = "Link Broken"
                 If VPx.Status.Parse(SerialStream.Data) = 0 Then
                     Dim str1 As String
-                    str1 = "Battery = " & VPx.Status.Battery.ToString.Trim & " %" & Chr(13) & Chr(10)
-                    str1 = str1 & "Main Board Temp:  " & Format(VPx.Status.Board_Temp, "F2") & Chr(13) & Chr(10)
-                    str1 = str1 & "Total Num XMITs:  " & VPx.Status.Xmits_Since_BAT_Install.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Link State:  " & VPx.Status.Link_State.ToString & " (" & LinkStateName(VPx.Status.Link_State) & ")" & Chr(13) & Chr(10)
-                    str1 = str1 & "Broken Link Backoff:  " & VPx.Status.BrokenLink_Type.ToString & Chr(13) & Chr(10)
+                    str1 = "Battery = " & VPx.Status.Battery.ToString.Trim & " %" & vbCrLf
+                    str1 = str1 & "Main Board Temp:  " & Format(VPx.Status.Board_Temp, "F2") & vbCrLf
+                    str1 = str1 & "Total Num XMITs:  " & VPx.Status.Xmits_Since_BAT_Install.ToString & vbCrLf
+                    str1 = str1 & "Link State:  " & VPx.Status.Link_State.ToString & " (" & LinkStateName(VPx.Status.Link_State) & ")" & vbCrLf
+                    str1 = str1 & "Broken Link Backoff:  " & VPx.Status.BrokenLink_Type.ToString & vbCrLf
                     If VPx.Status.Last_RSSI = 0 Then
-                        str1 = str1 & "Last RSSI:  No Signal" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                        str1 = str1 & "Last RSSI:  No Signal" & vbCrLf & vbCrLf
                     Else
                         ' Last_RSSI holds the signal as an unsigned byte, and subtracting 256
                         ' gives the signed dB value, so 200 shows as -56 db. Zero is kept to mean
                         ' no signal.
-                        str1 = str1 & "Last RSSI:  " & (VPx.Status.Last_RSSI - 256).ToString & " db" & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                        str1 = str1 & "Last RSSI:  " & (VPx.Status.Last_RSSI - 256).ToString & " db" & vbCrLf & vbCrLf
                     End If
 
                     ' Radio.Type comes from the last RADIO_CMD parse. Type 3 shows
@@ -194,33 +194,33 @@ Partial Public Class frmServer
                     ' four bytes as a hex address.
                     If VPx.Radio.Type <> VPx.eRadioType.WiFi Then
                         Dim longAddr As UInt32 = BitConverter.ToUInt32(VPx.Status.Current_Link_Partner, 0)
-                        str1 = str1 & "RADIO Current Link Partner:  " & Format(longAddr, "X8") & Chr(13) & Chr(10)
-                        str1 = str1 & "RADIO Hops to AP:  " & VPx.Status.Num_of_Hops_To_AP.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                        str1 = str1 & "RADIO Current Link Partner:  " & Format(longAddr, "X8") & vbCrLf
+                        str1 = str1 & "RADIO Hops to AP:  " & VPx.Status.Num_of_Hops_To_AP.ToString & vbCrLf & vbCrLf
                     Else
-                        str1 = str1 & "WIFI Router MAC Addr:  " & MacToString(VPx.Status.Current_Link_Partner) & Chr(13) & Chr(10)
-                        str1 = str1 & "WIFI DHCP Lease Time:  " & VPx.Status.WiFi_DHCP_Lease_Time.ToString & Chr(13) & Chr(10)
-                        str1 = str1 & "WIFI Local Port:  " & VPx.Status.WiFi_Local_Port.ToString & Chr(13) & Chr(10)
-                        str1 = str1 & "WIFI Module MAC Addr:  " & MacToString(VPx.Status.WiFi_MAC_ADDR) & Chr(13) & Chr(10)
-                        str1 = str1 & "WIFI Num Auth Err:  " & VPx.Status.Num_of_WiFi_Authntication_error.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                        str1 = str1 & "WIFI Router MAC Addr:  " & MacToString(VPx.Status.Current_Link_Partner) & vbCrLf
+                        str1 = str1 & "WIFI DHCP Lease Time:  " & VPx.Status.WiFi_DHCP_Lease_Time.ToString & vbCrLf
+                        str1 = str1 & "WIFI Local Port:  " & VPx.Status.WiFi_Local_Port.ToString & vbCrLf
+                        str1 = str1 & "WIFI Module MAC Addr:  " & MacToString(VPx.Status.WiFi_MAC_ADDR) & vbCrLf
+                        str1 = str1 & "WIFI Num Auth Err:  " & VPx.Status.Num_of_WiFi_Authntication_error.ToString & vbCrLf & vbCrLf
                     End If
 
-                    str1 = str1 & "Link Lost Count:  " & VPx.Status.Num_of_Link_Lost.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num No ACKs:  " & VPx.Status.Num_of_NACKs.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num Retries:  " & VPx.Status.Num_of_Retries.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num Log Packets:  " & VPx.Status.Logged_Data_Count.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num WatchDog Errors:  " & VPx.Status.Num_of_WiFi_WatchDog_error.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num WiFi Join Timeout:  " & VPx.Status.Num_of_WiFi_JoinTimout_error.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num WiFi Connect Errors:  " & VPx.Status.Num_of_WiFi_Connect_error.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num Write Flash:  " & VPx.Status.Num_of_FLASH_Writes.ToString & Chr(13) & Chr(10)
-                    str1 = str1 & "Num Write EEPROM:  " & VPx.Status.Num_of_EEPROM_Writes.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10)
+                    str1 = str1 & "Link Lost Count:  " & VPx.Status.Num_of_Link_Lost.ToString & vbCrLf
+                    str1 = str1 & "Num No ACKs:  " & VPx.Status.Num_of_NACKs.ToString & vbCrLf
+                    str1 = str1 & "Num Retries:  " & VPx.Status.Num_of_Retries.ToString & vbCrLf
+                    str1 = str1 & "Num Log Packets:  " & VPx.Status.Logged_Data_Count.ToString & vbCrLf
+                    str1 = str1 & "Num WatchDog Errors:  " & VPx.Status.Num_of_WiFi_WatchDog_error.ToString & vbCrLf
+                    str1 = str1 & "Num WiFi Join Timeout:  " & VPx.Status.Num_of_WiFi_JoinTimout_error.ToString & vbCrLf
+                    str1 = str1 & "Num WiFi Connect Errors:  " & VPx.Status.Num_of_WiFi_Connect_error.ToString & vbCrLf
+                    str1 = str1 & "Num Write Flash:  " & VPx.Status.Num_of_FLASH_Writes.ToString & vbCrLf
+                    str1 = str1 & "Num Write EEPROM:  " & VPx.Status.Num_of_EEPROM_Writes.ToString & vbCrLf & vbCrLf
                     Dim idx As Integer
                     For idx = 0 To 10
                         ' The value 255 marks an unused verbosity slot; slots 0-10 are checked.
                         If VPx.Status.Debug_Verbosity(idx) < 255 Then
-                            str1 = str1 & "DV(" & idx.ToString.Trim & "):  " & VPx.Status.Debug_Verbosity(idx).ToString & Chr(13) & Chr(10)
+                            str1 = str1 & "DV(" & idx.ToString.Trim & "):  " & VPx.Status.Debug_Verbosity(idx).ToString & vbCrLf
                         End If
                     Next idx
-                    str1 = str1 & Chr(13) & Chr(10) & "Radio Module Rev: " & VPx.Status.RadioModuleRev
+                    str1 = str1 & vbCrLf & "Radio Module Rev: " & VPx.Status.RadioModuleRev
                     str = str1
                     SerialStream.Command = SerialStream.Commands.None
                 End If

@@ -254,18 +254,18 @@ Partial Public Class frmServer
                                                     ' 28-byte beacons whose byte 1 is not AD produce no
                                                     ' output.
                                                     If Format(RCV_Buffer(intStartByte + 1), "X2") = "AD" Then 'Local Sensor
-                                                        strTempPkt = Now.ToString & Chr(9) &
-                                                                    Now.Millisecond.ToString & Chr(9) &
-                                                                    Format(RCV_Buffer(intStartByte + 1), "X2") & Chr(9)
+                                                        strTempPkt = Now.ToString & vbTab &
+                                                                    Now.Millisecond.ToString & vbTab &
+                                                                    Format(RCV_Buffer(intStartByte + 1), "X2") & vbTab
 
                                                         'parse out the data fields, calc. the elapsed time, and add to list ith serial number for CABS recieved in Half Duplex Configuration
                                                         Dim strSN As String = Format(RCV_Buffer(intStartByte + 5), "X2") & Format(RCV_Buffer(intStartByte + 4), "X2") & Format(RCV_Buffer(intStartByte + 3), "X2") & Format(RCV_Buffer(intStartByte + 2), "X2")
-                                                        strTempPkt = strTempPkt & strSN & Chr(9)
+                                                        strTempPkt = strTempPkt & strSN & vbTab
                                                         ' Example: a byte value of 128 gives 1000 * 128 /
                                                         ' 256 = 500.
                                                         Dim sngTemp As Single = 1000 * RCV_Buffer(intStartByte + 10) / 256.0
-                                                        strTempPkt = strTempPkt & Format(sngTemp, "F0") & Chr(9) &
-                                                                     RCV_Buffer(intStartByte + 11).ToString & Chr(9)
+                                                        strTempPkt = strTempPkt & Format(sngTemp, "F0") & vbTab &
+                                                                     RCV_Buffer(intStartByte + 11).ToString & vbTab
                                                         ' The timestamp is four bytes at offset 21, read
                                                         ' little-endian by BitConverter and shown in local
                                                         ' time.
@@ -289,10 +289,10 @@ Partial Public Class frmServer
                                                             strElap = "  " & strElap
                                                         End If
                                                         LinxAPs(intAPIDX).dblElapsed = Microsoft.VisualBasic.DateAndTime.Timer
-                                                        strTempPkt = strTempPkt & dtLocal.ToString & Chr(9) &
-                                                                    RCV_Buffer(intStartByte + 25).ToString & Chr(9) &
-                                                                    strElap & Chr(9) &
-                                                                    (intAPIDX + 1).ToString & Chr(9)
+                                                        strTempPkt = strTempPkt & dtLocal.ToString & vbTab &
+                                                                    RCV_Buffer(intStartByte + 25).ToString & vbTab &
+                                                                    strElap & vbTab &
+                                                                    (intAPIDX + 1).ToString & vbTab
                                                         'compare the CRC in message to CRC calculated for message
                                                         Dim strCRCCalc As String = Format(CalcCRCforByteArray(intStartByte + 12, intStartByte + 25, RCV_Buffer), "X4")
                                                         Dim strCRCRcv As String = Format(RCV_Buffer(intStartByte + 26) + 256 * RCV_Buffer(intStartByte + 27), "X4")
@@ -309,10 +309,10 @@ Partial Public Class frmServer
                                                         End If
                                                     End If
                                                 Else
-                                                    Me.txtSerialDataAppendText(Now.ToString & "  " & Chr(9) & strPktRcv & Chr(9) & " Not Beacon")
+                                                    Me.txtSerialDataAppendText(Now.ToString & "  " & vbTab & strPktRcv & vbTab & " Not Beacon")
                                                 End If
                                             Else
-                                                Me.txtSerialDataAppendText(Now.ToString & "  " & Chr(9) & strPktRcv & Chr(9) & " Not Beacon")
+                                                Me.txtSerialDataAppendText(Now.ToString & "  " & vbTab & strPktRcv & vbTab & " Not Beacon")
                                             End If
                                         Else
                                             Exit Do
