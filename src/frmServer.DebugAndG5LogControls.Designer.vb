@@ -44,7 +44,7 @@ Partial Class frmServer
     Friend WithEvents txtDebugStats As System.Windows.Forms.TextBox
     Friend WithEvents Label58 As System.Windows.Forms.Label
     Friend WithEvents butResetStats As System.Windows.Forms.Button
-    Friend WithEvents chkAmegaRS485 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkQuarotraRS485 As System.Windows.Forms.CheckBox
     Friend WithEvents chkLinxSniffer As System.Windows.Forms.CheckBox
     Friend WithEvents chkUseWifiHash As System.Windows.Forms.CheckBox
     Friend WithEvents Label63 As System.Windows.Forms.Label

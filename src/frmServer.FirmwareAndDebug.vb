@@ -431,7 +431,7 @@ Catch_Err:
             ' changed.
             SerialPort.Close()
             Dim intBaud As Integer = BAUD_VPX_115K
-            If chkQuarotraRS485.Checked Then intBaud = BAUD_AMEGA_19K
+            If chkQuarotraRS485.Checked Then intBaud = BAUD_QUAROTRA_19K
             ' Linx is checked last, so if both boxes are checked it wins at 57600. With neither
             ' checked, the rate is 115200. The framing is always 8N1.
             If chkLinxSniffer.Checked Then intBaud = BAUD_LINX_57K

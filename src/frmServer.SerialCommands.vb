@@ -262,7 +262,7 @@ Show_Error:
             If Not (SerialPort.IsOpen) And sender IsNot butListen Then Exit Sub
             Dim rate As Integer = BAUD_VPX_115K 'VPx Baud Rate
             If chkQuarotraRS485.Checked Then
-                rate = BAUD_AMEGA_19K
+                rate = BAUD_QUAROTRA_19K
             End If
             ' The sniffer box is tested last, so with both boxes checked 57600 wins over 19200.
             If chkLinxSniffer.Checked Then

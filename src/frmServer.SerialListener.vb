@@ -3,8 +3,6 @@ Imports System.IO.Ports
 Partial Public Class frmServer
     Inherits System.Windows.Forms.Form
 
-    Private Const BAUD_QUAROTRA_19K As Integer = 19200
-    Friend WithEvents chkQuarotraRS485 As System.Windows.Forms.CheckBox
     ' Set while a reopen of the port has failed and left it closed, so that the next tick retries.
     Private blnReopenFailed As Boolean
 

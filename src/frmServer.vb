@@ -105,7 +105,7 @@ Partial Public Class frmServer
     ''' At 10 bits per byte this is 1,920 bytes per second, six times slower than the 115200 rate.
     ''' Timeouts sized for the faster rate can expire early here.
     ''' </summary>
-    Private Const BAUD_AMEGA_19K As Integer = 19200
+    Private Const BAUD_QUAROTRA_19K As Integer = 19200
     ''' <summary>
     ''' At 10 bits per byte this is 5,760 bytes per second, half the 115200 rate.
     ''' </summary>
