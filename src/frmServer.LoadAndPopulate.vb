@@ -349,8 +349,7 @@ Null:
     End Sub
     '--------------------------------------------------------------------
     Private Sub GetCommPorts()
-        Dim ndx, i, com_port_idx As Integer
-        Dim strCOMXX As String
+        Dim i, com_port_idx As Integer
 
         '----Remember the current index...
         com_port_idx = cmbCOM_Port.SelectedIndex
@@ -364,7 +363,6 @@ Null:
         cmbCOM_Port.Items.Clear()
 
         '----- Get the available COM ports
-        ndx = 0
         For i = 0 To My.Computer.Ports.SerialPortNames.Count - 1
             cmbCOM_Port.Items.Add(My.Computer.Ports.SerialPortNames(i))
         Next
